@@ -1,0 +1,5 @@
+Namespace WinFormsHelpers
+Partial Public Class Frm_Mensajes
+
+End Class
+End Namespace

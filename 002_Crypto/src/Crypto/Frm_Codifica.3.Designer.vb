@@ -1,0 +1,6 @@
+Namespace Crypto
+Partial Class Frm_Codifica
+    Inherits System.Windows.Forms.Form
+
+End Class
+End Namespace

@@ -1,0 +1,6 @@
+Namespace Crypto
+Partial Class Frm_Licencia
+    Inherits System.Windows.Forms.Form
+
+End Class
+End Namespace
