@@ -422,6 +422,10 @@ Public Class Cls_Popup
             .FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
             .StartPosition = FormStartPosition.Manual
         End With
+        ' The timers tick on the thread that owns the form, which their handlers move and fade.
+        tmAnimation.SynchronizingObject = fPopup
+        tmWait.SynchronizingObject = fPopup
+        tmWaitEnd.SynchronizingObject = fPopup
 
         ' Popup runs a message loop for the form, so the constructor does not return until
         ' ClosePopup calls Application.Exit.
@@ -443,6 +447,8 @@ Public Class Cls_Popup
     ''' closes. The pointer entering pauses either phase.
     ''' </summary>
     Private Sub tmShow_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmAnimation.Elapsed
+        ' A tick already queued when the timer was stopped is dropped.
+        If Not tmAnimation.Enabled Then Exit Sub
         If isOpening Then
             ' Hovering during the slide-in freezes the form at full opacity where it is. No wait
             ' stage starts from this branch.
@@ -498,6 +504,7 @@ Public Class Cls_Popup
     ''' </summary>
     Private Sub tmWait_Elapsed(ByVal sender As Object, ByVal e As EventArgs) Handles tmWait.Elapsed
         Dim dOpacity As Double
+        If Not tmWait.Enabled Then Exit Sub
 
         iCounter += tmWait.Interval
         dOpacity = fPopup.Opacity + Me.OpacityStep
@@ -531,6 +538,7 @@ Public Class Cls_Popup
     ''' </summary>
     Private Sub tmWaitEnd_Elapsed(ByVal sender As Object, ByVal e As EventArgs) Handles tmWaitEnd.Elapsed
         Dim dOpacity As Double
+        If Not tmWaitEnd.Enabled Then Exit Sub
 
         iCounter += tmWaitEnd.Interval
         dOpacity = fPopup.Opacity - Me.OpacityEndStep

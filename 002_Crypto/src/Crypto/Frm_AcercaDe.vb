@@ -85,7 +85,7 @@ Public Class Frm_AcercaDe
 
         Dim Program As String = ""
 
-        Program = AppContext.AppConfig.Opc_Programa_ComprarDir
+        Program = AppContext.AppConfig.Opc_Programa_WebDir
 
         If AppContext.AppConfig.ModeHolder.Modo <> 0 Then
 
@@ -100,7 +100,7 @@ Public Class Frm_AcercaDe
 
         Dim Program As String = ""
 
-        Program = AppContext.AppConfig.Opc_Programa_WebDir
+        Program = AppContext.AppConfig.Opc_Programa_ComprarDir
 
         If AppContext.AppConfig.ModeHolder.Modo <> 0 Then
 
