@@ -428,7 +428,7 @@ Public Class Cls_Popup
         tmWaitEnd.SynchronizingObject = fPopup
 
         ' Popup runs a message loop for the form, so the constructor does not return until
-        ' ClosePopup calls Application.Exit.
+        ' ClosePopup calls Application.ExitThread.
         Fcn_Popup_Template(Template, ImagePath, Titulo_Superior, Titulo, Mensaje, Sonido)
 
     End Sub
@@ -701,7 +701,7 @@ Public Class Cls_Popup
 #Region "******* Mostrar Popup *******"
 
         ' The timer starts before the form is shown. Application.Run then pumps messages on this
-        ' thread until Application.Exit.
+        ' thread until Application.ExitThread.
         tmAnimation.Start()
         fPopup.Show()
         Application.Run(fPopup)
@@ -871,9 +871,8 @@ Public Class Cls_Popup
         tmWaitEnd.Stop()
         fPopup.Hide()
         isOpening = True
-        ' Application.Exit ends every message loop in the process and closes the application's
-        ' open forms, not only the loop started in Popup.
-        Application.Exit()
+        ' Ends only this thread's message loop, the one started in Popup, and closes its form.
+        Application.ExitThread()
     End Sub
 
     Private Sub fPopup_LinkClick() Handles fPopup.LinkClick
