@@ -159,7 +159,7 @@ Partial Public Class Frm_Codifica
 
                             DetenSt = DetenSt & ": " & ext & "."
 
-                            WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, _encoder2.MensajesObj, DetenSt, Nothing, True, True, False, False, MyErr)
+                            FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, _encoder2.MensajesObj, DetenSt, Nothing, True, True, False, False, MyErr)
 
                             ' A read failure ends the whole batch with Exit Do, and later files
                             ' are not processed.
@@ -169,7 +169,7 @@ Partial Public Class Frm_Codifica
                                 _encoder2.ErrorExcp = MyErr.ErrorExcp
                                 _encoder2.ErrorCod = 1
                                 _encoder2.ErrorMensaje = MyErr.ErrorMensaje
-                                WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, _encoder2.ErrorMensajesObj, _encoder2.ErrorMensaje, Nothing,
+                                FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, _encoder2.ErrorMensajesObj, _encoder2.ErrorMensaje, Nothing,
                                                         True, True, False, False, MyErr)
                                 Exit Do
                             End If
@@ -213,7 +213,7 @@ Partial Public Class Frm_Codifica
 
                             DetenSt = DetenSt & ": " & ext & "."
 
-                            WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, _encoder2.MensajesObj, DetenSt, Nothing, True, True, False, False, MyErr)
+                            FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, _encoder2.MensajesObj, DetenSt, Nothing, True, True, False, False, MyErr)
 
                             MyErr = DocumentFileHelper.ReadFileBytes(AppContext.AppConfig.ModeHolder.Idioma, _encoder2.Archivo_Origen, _encoder2.OrigenBytes)
                             If MyErr.ErrorFcn Then
@@ -221,7 +221,7 @@ Partial Public Class Frm_Codifica
                                 _encoder2.ErrorExcp = MyErr.ErrorExcp
                                 _encoder2.ErrorCod = 1
                                 _encoder2.ErrorMensaje = MyErr.ErrorMensaje
-                                WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, _encoder2.ErrorMensajesObj, _encoder2.ErrorMensaje, Nothing,
+                                FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, _encoder2.ErrorMensajesObj, _encoder2.ErrorMensaje, Nothing,
                                                         True, True, False, False, MyErr)
                                 Exit Do
                             End If

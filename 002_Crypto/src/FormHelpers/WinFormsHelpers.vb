@@ -203,7 +203,7 @@ Namespace FormHelpers
             '---
             Try
                 If (ObjRchTxt Is Nothing = False) Then
-                    ObjRchTxt = ObjRchTxt.Invoke
+                    ObjRchTxt = Cls_Codificacion.ControlHelper.Fcn_ObtenerControl(ObjRchTxt, Nothing)
                     '--- *Invoke a RichTextBox
                     If (BoolFormat = True) Then
                         ' DatIni is taken once at entry, so the stamp shows when the call began,
