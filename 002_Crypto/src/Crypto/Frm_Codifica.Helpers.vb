@@ -7,7 +7,7 @@ Partial Public Class Frm_Codifica
         Return NewLateBinding.LateGet(Instancia, Tipo, Miembro, Argumentos, Nombres, TiposArg, CopiaVuelta)
     End Function
     Private Sub LateSetMember(Instancia As Object, Tipo As Type, Miembro As String, Argumentos As Object(), Nombres As String(), TiposArg As Type(), Optimista As Boolean, RValueBase As Boolean)
-        NewLateBinding.LateSet(Instancia, Tipo, Miembro, Argumentos, Nombres, TiposArg, Optimista, RValueBase)
+        NewLateBinding.LateSet(Instancia, Tipo, Miembro, Argumentos, Nombres, TiposArg, Optimista, RValueBase, CallType.Set)
     End Sub
     Private Sub LateSetMemberSimple(Instancia As Object, Tipo As Type, Miembro As String, Argumentos As Object(), Nombres As String(), TiposArg As Type())
         NewLateBinding.LateSet(Instancia, Tipo, Miembro, Argumentos, Nombres, TiposArg)
