@@ -225,11 +225,11 @@ Partial Public Class Frm_Codifica
             ' ThreadAbortException, ObjectDisposedException and NullReferenceException are caught
             ' silently above, so only other exceptions reach this point. On .NET Framework a
             ' ThreadAbortException is raised again by the runtime at the end of its catch block.
-            ErrorState.ErrorFcn = True
-            ErrorState.ErrorExcp = ex__arg
+            _formOptions.ErrorFcn = True
+            _formOptions.ErrorExcp = ex__arg
             ' Error code 1 is recorded for any failure of this method, whatever the exception
             ' type.
-            ErrorState.ErrorCod = 1
+            _formOptions.ErrorCod = 1
             ' The default message text is used for every mode except 1, including modes that set
             ' no captions.
             Dim mensaje As String = StringResources.StringLookup.GetString(42786)
@@ -241,11 +241,11 @@ Partial Public Class Frm_Codifica
             mensaje = mensaje & StringResources.StringLookup.GetString(42922) & CStr(GetExceptionHResult(ex__arg)) & StringResources.StringLookup.GetString(308) & ExceptionToText(ex__arg)
             ' The message is stored even when there is no display to write it to, so it can be
             ' read later.
-            ErrorState.ErrorMensaje = mensaje
-            ' Without a display object the failure is only kept in ErrorState and nothing is
+            _formOptions.ErrorMensaje = mensaje
+            ' Without a display object the failure is only kept in _formOptions and nothing is
             ' shown.
-            If ErrorState.ErrorMensajesObj IsNot Nothing Then
-                WriteEncodedText(ErrorState.ErrorMensajesObj, mensaje, Nothing, True, True, False, False)
+            If _formOptions.ErrorMensajesObj IsNot Nothing Then
+                WriteEncodedText(_formOptions.ErrorMensajesObj, mensaje, Nothing, True, True, False, False)
             End If
         End Try
     End Sub
