@@ -11,6 +11,8 @@ Public Class Cls_Codificar_General
     Public Enum InfoAcc As Integer
         Encode = 0
         Decode = 1
+        Codificar = 0 'Nombres que usa el programa (posiciones del combo)
+        Decodificar = 1
     End Enum
 
     Public Enum InfoTipo As Integer
@@ -27,21 +29,25 @@ Public Class Cls_Codificar_General
         Lemon = 1
         Orange = 2
         Cherry = 3
+        SinCodificacion = 0
     End Enum
 
     Public Enum InfoEnc As Integer
         Sin_Definir = 0
         Nectarine = 1
+        SinEncriptar = 0
     End Enum
 
     Public Enum InfoCom As Integer
         Sin_Definir = 0
         Gzip = 1
+        SinCompresion = 0
     End Enum
 
     Public Enum InfoOfu As Integer
         Sin_Definir = 0
         Kumquat = 1
+        SinOfuscar = 0
     End Enum
 
     Public Enum InfoError As Integer
@@ -57,12 +63,17 @@ Public Class Cls_Codificar_General
         Texto = 0
         TextoRtf = 1
         Archivo = 2
+        Formato = 1 'Texto enriquecido (Rtf)
+        Binario = 1
+        Carpeta = 1
+        Archivos = 2
     End Enum
 
 
     Public Enum InfoDes As Integer
         Texto = 0
         TextoRtf = 1
+        Binario = 1
     End Enum
 
     Public Structure Encode
@@ -342,7 +353,7 @@ evitando problemas con la codificación de porcentaje y la decodificación desde
                     Exit Sub
                 End Try
 
-                If ErrorFcn Then
+                If EncodeStringByte.Bytes IsNot Nothing Then
                     EncodeStringByte.Texto = System.Text.Encoding.Default.GetString(EncodeStringByte.Bytes)
                 End If
 
@@ -420,8 +431,8 @@ evitando problemas con la codificación de porcentaje y la decodificación desde
 
         Catch ex As Exception
 
-            OpcFcn.ErrorFcn = OpcFcn.ErrorFcn
-            OpcFcn.ErrorExcp = OpcFcn.ErrorExcp
+            OpcFcn.ErrorFcn = True
+            OpcFcn.ErrorExcp = ex
             OpcFcn.ErrorCod = 1
 
             OpcFcn.ErrorMensaje = "Error en la Funcion (Fcn_CodificaCab): Errores al Generar la cabecera de Encodificacion se genero los siguientes errores:"
@@ -494,9 +505,9 @@ evitando problemas con la codificación de porcentaje y la decodificación desde
             EncodeStringByte.ErrorFcn = True
             EncodeStringByte.ErrorExcp = ex
             EncodeStringByte.ErrorCod = InfoError.Error_de_Programa
-            Opc_Fcn.ErrorMensaje = "Error en la Funcion (Fcn_CodificaCabCom): Errors al Leer la Cabecera, se encuentra con Errores:"
+            EncodeStringByte.ErrorMensaje = "Error en la Funcion (Fcn_CodificaCabCom): Errors al Leer la Cabecera, se encuentra con Errores:"
             If Idioma = 1 Then
-                Opc_Fcn.ErrorMensaje = "Error at Function (Fcn_CodificaCabCom): In Reading Header Error it is encountered:"
+                EncodeStringByte.ErrorMensaje = "Error at Function (Fcn_CodificaCabCom): In Reading Header Error it is encountered:"
             End If
             Call Fcn_EncodeStringByteError(EncodeStringByte, EncodeStringByte.ErrorMensaje, ex, False, False)
 
@@ -523,9 +534,9 @@ evitando problemas con la codificación de porcentaje y la decodificación desde
                 EncodeStringByte.ErrorFcn = True
                 EncodeStringByte.ErrorExcp = Nothing
                 EncodeStringByte.ErrorCod = InfoError.Error_de_Programa
-                Opc_Fcn.ErrorMensaje = "Error en la Funcion (Fcn_CodificaCabCom): Errores al Leer la Cabecera, se encuentra con Errores:"
+                EncodeStringByte.ErrorMensaje = "Error en la Funcion (Fcn_CodificaCabCom): Errores al Leer la Cabecera, se encuentra con Errores:"
                 If Idioma = 1 Then
-                    Opc_Fcn.ErrorMensaje = "Error at the Function (Fcn_CodificaCabCom): When Reading Header it is encountered with Errors:"
+                    EncodeStringByte.ErrorMensaje = "Error at the Function (Fcn_CodificaCabCom): When Reading Header it is encountered with Errors:"
                 End If
                 Call Fcn_EncodeStringByteError(EncodeStringByte, EncodeStringByte.ErrorMensaje, Nothing, False, False)
                 Exit Sub
@@ -544,9 +555,9 @@ evitando problemas con la codificación de porcentaje y la decodificación desde
             EncodeStringByte.ErrorFcn = True
             EncodeStringByte.ErrorExcp = ex
             EncodeStringByte.ErrorCod = InfoError.Error_de_Programa
-            Opc_Fcn.ErrorMensaje = "Error en la Funcion (Fcn_CodificaCabLee): Errors al Extraer la Cabecera, se encuentra con Errores:"
+            EncodeStringByte.ErrorMensaje = "Error en la Funcion (Fcn_CodificaCabLee): Errors al Extraer la Cabecera, se encuentra con Errores:"
             If Idioma = 1 Then
-                Opc_Fcn.ErrorMensaje = "Error at Function (Fcn_CodificaCabLee): In Reading Header Error it is encountered:"
+                EncodeStringByte.ErrorMensaje = "Error at Function (Fcn_CodificaCabLee): In Reading Header Error it is encountered:"
             End If
             Call Fcn_EncodeStringByteError(EncodeStringByte, EncodeStringByte.ErrorMensaje, ex, False, False)
             Exit Sub

@@ -283,6 +283,7 @@ Public Module Mdl_General
     Public Enum Idiomas As Integer
         ESP = 0 'Español - es
         ENG = 1 'Inglés - en
+        English = 1
         CAT = 2
         ALE = 3
         ITA = 4
