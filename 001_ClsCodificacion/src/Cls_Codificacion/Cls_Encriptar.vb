@@ -25,6 +25,11 @@ Namespace Cls_Codificacion
             End Set
         End Property
 
+        ' Sin clave ni vector: lo que se cifre o descifre con esta instancia no sirve como licencia.
+        Public Sub New()
+            Fcn_EncTDes_Ini()
+        End Sub
+
         Public Sub New(ByVal Idioma As Integer, ByRef EncodeStringByte As Cls_Codificar_General.EncodeStringByte, ByVal Password As String)
             Fcn_EncTDes_Ini()
             Fcn_EncTDes_Passwortokeyiv(Idioma, EncodeStringByte, Password)

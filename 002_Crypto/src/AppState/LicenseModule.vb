@@ -321,6 +321,8 @@ Namespace AppState
             SetTableEntry(MessageTable, 10, 0, StringLookup.GetString(27646) & suffixText & extraText)
             SetTableEntry(MessageTable, 10, 1, StringLookup.GetString(27904) & suffixText & extraText)
 
+            LoadLicenseLists()
+
         End Sub
 
         ''' <summary>
@@ -857,6 +859,7 @@ Namespace AppState
                 isTimerStarted = True
                 LastTickTime = DateTime.Now
                 checkTimer = New System.Timers.Timer(checkInterval)
+                checkTimer.SynchronizingObject = LicenseForm
                 AddHandler checkTimer.Elapsed, AddressOf OnCheckTimerElapsed
                 checkTimer.Enabled = timerEnabled
             End If

@@ -5,6 +5,7 @@ Partial Class Frm_Licencia
 
     Public Sub New()
         InitializeComponent()
+        InitializeLicenseForm()
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()> _

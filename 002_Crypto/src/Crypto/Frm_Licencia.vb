@@ -56,7 +56,7 @@ Partial Public Class Frm_Licencia
 
         End If
 
-        If Not Fcn_Validar_Email(GetLicenciaEmailTextBox(Me).Text) Then
+        If Not Fcn_EmailValidar(GetLicenciaEmailTextBox(Me).Text) Then
 
             mensaje = StringResources.StringLookup.GetString(13122)
             If AppContext.AppConfig.ModeHolder.Modo = 1 Then

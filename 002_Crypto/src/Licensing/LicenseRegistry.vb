@@ -47,7 +47,7 @@ Partial Module LicenseRegistry
             ' The header record is read first and advances the stream, so DeserializeLicenseData
             ' starts right after it. WriteLicenseFile writes the same header before the data, and
             ' the two orders must match.
-            uRcHfV6cwUspnZ1iYO.RecordSerializer.DeserializeRecord(Info_FlujoArchivo)
+            uRcHfV6cwUspnZ1iYO.Mdl_ArchivoSeguridad.DeserializeRecord(Info_FlujoArchivo)
             If Document.Io.DocumentFileHelper.HasError Then
                 Estatus_Txt = StringResources.StringLookup.GetString(44488) & PathSettings.LicenseFilePath
                 ' Mode 1 swaps in its own message text; every other mode keeps the first one.
@@ -127,10 +127,10 @@ Partial Module LicenseRegistry
         If LicenseModule.LicenseForm.Opc_LicenciaSerieTextBox.Text.Trim() <> "" Then
             ArchivoLic.LicenseKey = LicenseModule.LicenseForm.Opc_LicenciaSerieTextBox.Text.Trim()
         End If
-        ArchivoLic.ResultText = GetMessageText(LicenseModule.MessageTable, LicenseModule.CurrentState, ModeHolder.Mode)
+        ArchivoLic.ResultText = GetTableEntry(LicenseModule.MessageTable, LicenseModule.CurrentState, ModeHolder.Mode)
         ' If the header or the data write fails, no message is shown here, IsLicenseChecked is
         ' left unchanged and the status is not refreshed.
-        If uRcHfV6cwUspnZ1iYO.RecordSerializer.SerializeRecord(flujo_Archivo, 12, 1) Then
+        If uRcHfV6cwUspnZ1iYO.Mdl_ArchivoSeguridad.SerializeRecord(flujo_Archivo, 12, 1) Then
             If LicenseModule.SerializeLicenseData(flujo_Archivo, ArchivoLic, EtiStatus, TxtComentarios, txtInformacion) Then
                 LicenseModule.IsLicenseChecked = True
                 Try
