@@ -15,7 +15,7 @@ Public Class LicenseTests
         Cls_Remotes.Rfl_Remote.Reg_Empresa = "Pruebas"
         Cls_Remotes.Rfl_Remote.Reg_Programa = Guid.NewGuid().ToString("N")
         Cls_Remotes.Rfl_Remote.Reg_ClaveLic = "Inicio"
-        AppContext.AppConfig.PathSettings.LicenseFilePath = Archivo
+        AppContext.AppConfig.PathSettings.RutaArchivo1 = Archivo
         LM.LicenseForm = New Frm_Licencia
     End Sub
 
@@ -57,8 +57,8 @@ Public Class LicenseTests
 
     <Fact>
     Public Sub CodigoConOtroPrefijo_Rechazado()
-        Dim Prefijo As String = New String("z"c, KeyLayout.PrefixLength)
-        If Prefijo = AppContext.AppConfig.LicensePrefix.ToLower() Then Prefijo = New String("y"c, KeyLayout.PrefixLength)
+        Dim Prefijo As String = New String("z"c, AppContext.KeyLayout.PrefixLength)
+        If Prefijo = AppContext.AppConfig.LicensePrefix.ToLower() Then Prefijo = New String("y"c, AppContext.KeyLayout.PrefixLength)
         Dim Fecha As String = Now.ToString(StringResources.StringLookup.GetString(13220)).PadRight(8).Substring(0, 8)
         Dim Codigo As Integer = Revisar(LM.ConvertBase64(1, Prefijo & "00" & "0030" & "0123456789" & Fecha & "00"))
         ' Con el sustituto de las cadenas ocultas la fecha no se lee (2), y esa revisión va antes que la del prefijo (1).
