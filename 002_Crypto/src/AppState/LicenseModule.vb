@@ -71,7 +71,7 @@ Namespace AppState
         Public IsLicenseBlocked As Boolean
         Public IsFormReady As Boolean
         Public IsLicenseChecked As Boolean
-        Public LicenseType As Integer
+        Public LicenseType As Integer = 1 ' Prueba hasta que la comprobación de la licencia diga otra cosa
         Private timerEnabled As Boolean
         Private firstWaitSeconds As Integer
         Private nextWaitSeconds As Integer

@@ -112,9 +112,9 @@ Partial Public Class Frm_Codifica
                     _encoder2.Archivo_Origen = _encoder2.Archivos_Origen(NoArchivoFor - 1)
 
                     Dim nombre As String
-                    nombre = DocumentFileHelper.GetPathPart(_encoder2.Archivo_Origen, 1, 0)
+                    nombre = DocumentFileHelper.GetPathSegment(_encoder2.Archivo_Origen, 1, 0)
                     ' ext is kept for the progress message written when the file is read.
-                    ext = DocumentFileHelper.GetPathPart(_encoder2.Archivo_Origen, 2, 0)
+                    ext = DocumentFileHelper.GetPathSegment(_encoder2.Archivo_Origen, 2, 0)
                     Dim nombre1 As String
                     Dim ext1 As String
                     nombre1 = nombre

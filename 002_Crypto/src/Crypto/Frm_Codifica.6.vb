@@ -59,13 +59,13 @@ Partial Public Class Frm_Codifica
                 If booSinBytes Then
                     rtbDestino.Rtf = Mensaje
                 Else
-                    rtbDestino.Rtf = BytesToStringWithEncoding(byteMensajeEncriptado, Codificacion)
+                    rtbDestino.Rtf = Mdl_Cadenas.Fcn_ArrayBytesToString(byteMensajeEncriptado, Codificacion)
                 End If
             Else
                 If booSinBytes Then
                     rtbDestino.Text &= Mensaje
                 Else
-                    rtbDestino.Text &= BytesToStringWithEncoding(byteMensajeEncriptado, Codificacion)
+                    rtbDestino.Text &= Mdl_Cadenas.Fcn_ArrayBytesToString(byteMensajeEncriptado, Codificacion)
                 End If
             End If
         End If
@@ -210,12 +210,12 @@ Partial Public Class Frm_Codifica
 
         ' The flag is cleared first so an earlier error does not stop this load.
         Document.Io.DocumentFileHelper.HasError = False
-        ResolveHandle(fsConfig)
+        uRcHfV6cwUspnZ1iYO.Mdl_ArchivoSeguridad.DeserializeRecord(fsConfig)
         If Document.Io.DocumentFileHelper.HasError Then
             Return
         End If
 
-        datosConfig = ResolveWrappedValue(fsConfig)
+        datosConfig = uRcHfV6cwUspnZ1iYO.Mdl_ArchivoSeguridad.DeserializeLicense(fsConfig)
         If Document.Io.DocumentFileHelper.HasError Then
             Return
         End If

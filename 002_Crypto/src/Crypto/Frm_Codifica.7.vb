@@ -38,8 +38,8 @@ Partial Public Class Frm_Codifica
         Datos.Opcion10 = AppContext.AppConfig.ModeHolder.Opcion10
 
         ' escribimos el archivo
-        If Not TestIndexedValue(Archivo, 31, 1) Then Exit Sub
-        If Not IsInstanceOfType(Archivo, Datos) Then Exit Sub
+        If Not uRcHfV6cwUspnZ1iYO.Mdl_ArchivoSeguridad.SerializeRecord(Archivo, 31, 1) Then Exit Sub
+        If Not uRcHfV6cwUspnZ1iYO.Mdl_ArchivoSeguridad.SerializeLicense(Archivo, Datos) Then Exit Sub
 
         ' cerramos el archivo
         Try
@@ -127,7 +127,7 @@ Partial Public Class Frm_Codifica
         Carpeta = CStr(AppContext.AppConfig.CarpetaTrabajo)
 
         ' verifique si se trabaja con texto
-        If (tipo = 1 And CallByName(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = Cls_Codificar_General.InfoOri.Texto) Or (tipo = 2 And CallByName(InvokeDelegate(ControlHost, GetInfoDesComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = Cls_Codificar_General.InfoDes.Texto) Then
+        If (tipo = 1 And CallByName(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = Cls_Codificacion.Cls_Codificar_General.InfoOri.Texto) Or (tipo = 2 And CallByName(InvokeDelegate(ControlHost, GetInfoDesComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = Cls_Codificacion.Cls_Codificar_General.InfoDes.Texto) Then
             EsTexto = True
             ' In text mode this fixed value replaces the working folder taken from the
             ' configuration.
@@ -155,18 +155,18 @@ Partial Public Class Frm_Codifica
             If Not EsTexto Then
                 ' Reading from a file uses the origin bytes for tipo 1 and the destination for
                 ' tipo 2; in text mode the matching RichTextBox is read instead.
-                Opciones = CreateOptionFunctionWithArgs(AppContext.AppConfig.ModeHolder.Idioma, Contenido, _encoder2.OrigenBytes, Nothing)
+                Opciones = Document.Io.DocumentFileHelper.ApplyOptionValues(AppContext.AppConfig.ModeHolder.Idioma, Contenido, _encoder2.OrigenBytes, Nothing)
             Else
-                Opciones = CreateOptionFunction(AppContext.AppConfig.ModeHolder.Idioma, CType(InvokeDelegate(ControlHost, GetOrigenRichTextBox(Me), Nothing), RichTextBox), Contenido)
+                Opciones = Document.Io.DocumentFileHelper.LoadRichTextDocument(AppContext.AppConfig.ModeHolder.Idioma, CType(InvokeDelegate(ControlHost, GetOrigenRichTextBox(Me), Nothing), RichTextBox), Contenido)
             End If
         End If
 
         ' destino
         If tipo = 2 Then
             If Not EsTexto Then
-                Opciones = CreateOptionFunctionWithArgs(AppContext.AppConfig.ModeHolder.Idioma, Contenido, Nothing, _encoder2.Destino)
+                Opciones = Document.Io.DocumentFileHelper.ApplyOptionValues(AppContext.AppConfig.ModeHolder.Idioma, Contenido, Nothing, _encoder2.Destino)
             Else
-                Opciones = CreateOptionFunction(AppContext.AppConfig.ModeHolder.Idioma, CType(InvokeDelegate(ControlHost, GetDestinoRichTextBox(Me), Nothing), RichTextBox), Contenido)
+                Opciones = Document.Io.DocumentFileHelper.LoadRichTextDocument(AppContext.AppConfig.ModeHolder.Idioma, CType(InvokeDelegate(ControlHost, GetDestinoRichTextBox(Me), Nothing), RichTextBox), Contenido)
             End If
         End If
 

@@ -35,7 +35,7 @@ Partial Public Class Frm_Codifica
         Dim SreFich As StreamReader = New StreamReader(CStr(InvokeFormHelper(Me).FileName))
         SreFich.Close()
         Dim FicheroNoDest As String = InvokeFormHelper(Me).FileName
-        Dim NumExt As String = Document.Io.DocumentFileHelper.GetFilePart(InvokeFormHelper(Me).FileName, 2, 0)
+        Dim NumExt As String = Document.Io.DocumentFileHelper.GetPathSegment(InvokeFormHelper(Me).FileName, 2, 0)
 
         ' Both positions test the lowercased extension. If both match, the B branch below runs
         ' last and its setting wins.
@@ -68,7 +68,7 @@ Partial Public Class Frm_Codifica
         Application.DoEvents()
         LoadImageList()
 
-        OpcFcn = BuildOptionFunction(AppContext.AppConfig.ModeHolder.Idioma, InvokeDelegate(ControlHost, rtpTexto, Nothing), FicheroNoDest)
+        OpcFcn = Document.Io.DocumentFileHelper.LoadDocumentByExtension(AppContext.AppConfig.ModeHolder.Idioma, InvokeDelegate(ControlHost, rtpTexto, Nothing), FicheroNoDest)
         ' This failure path reports, resets the session and restores the cursor. Combo boxes
         ' already set above are not reverted.
         If (OpcFcn.ErrorFcn = True) Then
@@ -194,11 +194,11 @@ Partial Public Class Frm_Codifica
     Private Sub OpcDetAdmin_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
         ' Both the key handler and the click handler pass the same label, text box, button and
         ' picture box, so both admin paths act on one set of controls.
-        CheckAdminKeyPress(InvokeDelegate(ControlHost, GetOpcDetAdminLabel(Me), Nothing), InvokeDelegate(ControlHost, GetOpcDetAdminTextBox(Me), Nothing), InvokeDelegate(ControlHost, GetOpcDetAdminButton(Me), Nothing), InvokeDelegate(ControlHost, GetOpcOpcDetAdminPictureBox(Me), Nothing), e)
+        Mdl_General.Fcn_AdminTecla(InvokeDelegate(ControlHost, GetOpcDetAdminLabel(Me), Nothing), InvokeDelegate(ControlHost, GetOpcDetAdminTextBox(Me), Nothing), InvokeDelegate(ControlHost, GetOpcDetAdminButton(Me), Nothing), InvokeDelegate(ControlHost, GetOpcOpcDetAdminPictureBox(Me), Nothing), e)
     End Sub
 
     Private Sub OpcDetAdmin_Click(ByVal sender As Object, ByVal e As EventArgs)
-        CheckAdminAccess(InvokeDelegate(ControlHost, GetOpcDetAdminLabel(Me), Nothing), InvokeDelegate(ControlHost, GetOpcDetAdminTextBox(Me), Nothing), InvokeDelegate(ControlHost, GetOpcDetAdminButton(Me), Nothing), InvokeDelegate(ControlHost, GetOpcOpcDetAdminPictureBox(Me), Nothing))
+        Mdl_General.Fcn_Admin(InvokeDelegate(ControlHost, GetOpcDetAdminLabel(Me), Nothing), InvokeDelegate(ControlHost, GetOpcDetAdminTextBox(Me), Nothing), InvokeDelegate(ControlHost, GetOpcDetAdminButton(Me), Nothing), InvokeDelegate(ControlHost, GetOpcOpcDetAdminPictureBox(Me), Nothing))
     End Sub
 
     Private Sub InfoEnc_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
