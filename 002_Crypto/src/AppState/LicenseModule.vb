@@ -71,7 +71,7 @@ Namespace AppState
         Public IsLicenseBlocked As Boolean
         Public IsFormReady As Boolean
         Public IsLicenseChecked As Boolean
-        Public LicenseType As Integer
+        Public LicenseType As Integer = 1 ' Prueba hasta que la comprobación de la licencia diga otra cosa
         Private timerEnabled As Boolean
         Private firstWaitSeconds As Integer
         Private nextWaitSeconds As Integer
@@ -320,6 +320,8 @@ Namespace AppState
             LabelTable(10) = StringLookup.GetString(27636)
             SetTableEntry(MessageTable, 10, 0, StringLookup.GetString(27646) & suffixText & extraText)
             SetTableEntry(MessageTable, 10, 1, StringLookup.GetString(27904) & suffixText & extraText)
+
+            LoadLicenseLists()
 
         End Sub
 
@@ -857,6 +859,7 @@ Namespace AppState
                 isTimerStarted = True
                 LastTickTime = DateTime.Now
                 checkTimer = New System.Timers.Timer(checkInterval)
+                checkTimer.SynchronizingObject = LicenseForm
                 AddHandler checkTimer.Elapsed, AddressOf OnCheckTimerElapsed
                 checkTimer.Enabled = timerEnabled
             End If
