@@ -6,27 +6,38 @@ Imports DFH = Document.Io.DocumentFileHelper
 ' Ventanas auxiliares (Acerca de, mensajes, popup) y el guardado y carga de archivos del programa
 Public Class FormsTests
 
-    Private Shared Function Control(Forma As Form, Nombre As String) As Control
-        Return Forma.Controls.Find(Nombre, True).Single()
-    End Function
+    <Fact>
+    Public Sub AcercaDe_SeAbreDesdeAyuda_ConLosTextosConfigurados_YAlCerrarSeOculta()
+        Dim Ventana As New Crypto.Frm_Codifica
+        Try
+            GetType(Crypto.Frm_Codifica).GetMethod("LoadForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Ventana, Nothing)
+            Ventana.MenuAyudaAcercaDeToolStripMenuItem.PerformClick()
+            Dim Acerca = Ventana.Frm_AcercaDe
+            Assert.True(Acerca.Visible)
+            Assert.NotEqual("", AppContext.AppConfig.TextoPrograma)
+            Assert.Equal(AppContext.AppConfig.TextoPrograma, Acerca.Opc_AcercaDeProgramaDefLabel.Text)
+            Assert.Equal(AppContext.AppConfig.TextoVersion, Acerca.Opc_AcercaDeVersionDefLabel.Text)
+            Assert.Equal(AppContext.AppConfig.TextoCopyright, Acerca.Opc_AcercaDeCopyLabel.Text)
+            Acerca.Close()
+            Assert.False(Acerca.Visible)
+            Assert.False(Acerca.IsDisposed)
+        Finally
+            AppContext.AppConfig.PathSettings.ExitConfirmed = True
+            Ventana.Close()
+            AppContext.AppConfig.PathSettings.ExitConfirmed = False
+        End Try
+    End Sub
 
     <Fact>
-    Public Sub AcercaDe_Y_Mensajes_SeAbren_YSeOcultanSinDestruirse()
-        Dim Acerca As New Crypto.Frm_AcercaDe
-        Acerca.Show()
-        Assert.True(Acerca.Visible)
-        Acerca.Close()
-        Assert.False(Acerca.Visible)
-        Assert.False(Acerca.IsDisposed)
-
+    Public Sub Mensajes_SeAbre_YSusBotonesLimpianYOcultan()
         Dim Mens As New Crypto.Frm_Mens
         Mens.Show()
-        Control(Mens, "Opc_DetExRichTextBox").Text = "detalle"
-        CType(Control(Mens, "Frm_MensajesLimpiarButton"), Button).PerformClick()
-        Assert.Equal("", Control(Mens, "Opc_DetExRichTextBox").Text)
+        Mens.Opc_DetExRichTextBox.Text = "detalle"
+        Mens.Frm_MensajesLimpiarButton.PerformClick()
+        Assert.Equal("", Mens.Opc_DetExRichTextBox.Text)
         Mens.Close()
         Assert.False(Mens.IsDisposed)
-        CType(Control(Mens, "Frm_MensajesCerrarButton"), Button).PerformClick()
+        Mens.Frm_MensajesCerrarButton.PerformClick()
         Assert.False(Mens.Visible)
     End Sub
 
