@@ -18,6 +18,7 @@ Public Class FormsTests
             Assert.Equal(AppContext.AppConfig.TextoPrograma, Acerca.Opc_AcercaDeProgramaDefLabel.Text)
             Assert.Equal(AppContext.AppConfig.TextoVersion, Acerca.Opc_AcercaDeVersionDefLabel.Text)
             Assert.Equal(AppContext.AppConfig.TextoCopyright, Acerca.Opc_AcercaDeCopyLabel.Text)
+            Assert.Equal({"2.1.0.0", "Copyright © 2015"}, {Acerca.Opc_AcercaDeVersionDefLabel.Text, Acerca.Opc_AcercaDeCopyLabel.Text})
             Acerca.Close()
             Assert.False(Acerca.Visible)
             Assert.False(Acerca.IsDisposed)
@@ -65,6 +66,20 @@ Public Class FormsTests
             Assert.Equal(New Byte() {0, 1, 254, 255}, Leidos)
         Finally
             File.Delete(Ruta)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Archivo_GuardadoNumerado_EsUnArchivoQueSeEscribe()
+        Dim Carpeta = Path.Combine(Path.GetTempPath(), "frm_" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+        Dim Ruta As String = "", Nombre As String = "", Mensaje As String = ""
+        Try
+            Assert.True(DFH.SaveReportWithRetry(0, 1, 0, Mensaje, Carpeta, "Rep", ".", "txt", "0000", Ruta, Nombre))
+            Assert.EndsWith("Rep0001.txt", Ruta)
+            Assert.False(Directory.Exists(Ruta))
+            File.WriteAllText(Ruta, "informe")
+        Finally
+            Directory.Delete(Carpeta, True)
         End Try
     End Sub
 

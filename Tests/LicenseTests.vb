@@ -108,6 +108,7 @@ Public Class LicenseTests
         GetLicenciaSerieTextBox(LM.LicenseForm).Text = Convert.ToBase64String(New Byte(23) {})
         GetLicenseSaveButton(LM.LicenseForm).PerformClick()
         Assert.True(File.Exists(Archivo))
+        Assert.Equal("ana@ejemplo.com", GetLicenciaEmailTextBox(LM.LicenseForm).Text)
         Assert.Equal("", LM.Data.LicenciaTexto)
         Assert.Equal(1, LM.LicenseType)
     End Sub

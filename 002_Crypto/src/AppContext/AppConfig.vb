@@ -312,9 +312,9 @@ Public Module AppConfig
     ' Prefijo de las claves de licencia
     Public LicensePrefix As String = "Crypto"
 
-    ' Direcciones web (ajustes: cámbiense por las del programa)
-    Public Opc_Programa_WebDir As String = "https://www.example.com/"
-    Public Opc_Programa_ComprarDir As String = "https://www.example.com/"
+    ' Direcciones web: la del programa (Acerca de); la compra va al mismo sitio
+    Public Opc_Programa_WebDir As String = "http://www.oblazo.es"
+    Public Opc_Programa_ComprarDir As String = "http://www.oblazo.es"
     Public Opc_Programa_DirSeparador As String = ""
     Public Opc_Programa_DirParam() As String = {"", ""}
     Public LinkText As String = Opc_Programa_ComprarDir

@@ -69,7 +69,7 @@ Partial Public Class Frm_Licencia
         End If
 
         AppState.LicenseModule.Data.Nombre = GetLicenciaNombreTextBox(Me).Text
-        AppState.LicenseModule.Data.Email = GetLicenciaEmailTextBox(Me).Text
+        AppState.LicenseModule.Data.ContactEmail = GetLicenciaEmailTextBox(Me).Text
         AppState.LicenseModule.Data.TipoVersion = GetLicenciaTipoVersionComboBox(Me).SelectedIndex
         AppState.LicenseModule.Data.Codigo = GetLicenciaCodigoTextBox(Me).Text
         ' Cleared first so an empty serial or a failed decrypt saves an empty licence text instead

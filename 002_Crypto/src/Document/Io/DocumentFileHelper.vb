@@ -411,7 +411,7 @@ Namespace Document.Io
             Loop
 
             ' As above, errorMessage may be set here while the method still returns True.
-            TryWriteFile(messageMode, 1, showMessages, errorMessage, filePath, statusLabel, firstBox, secondBox)
+            TryWriteFile(messageMode, 1, showMessages, errorMessage, folderPath, statusLabel, firstBox, secondBox)
 
             If createFile = 1 Then
 
