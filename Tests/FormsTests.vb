@@ -22,6 +22,7 @@ Public Class FormsTests
             Acerca.Close()
             Assert.False(Acerca.Visible)
             Assert.False(Acerca.IsDisposed)
+            Assert.False(CierreCancelado(Acerca, CloseReason.WindowsShutDown))
         Finally
             AppContext.AppConfig.PathSettings.ExitConfirmed = True
             Ventana.Close()
@@ -40,6 +41,47 @@ Public Class FormsTests
         Assert.False(Mens.IsDisposed)
         Mens.Frm_MensajesCerrarButton.PerformClick()
         Assert.False(Mens.Visible)
+        ' Al salir la aplicación el cierre sigue adelante
+        Assert.False(CierreCancelado(Mens, CloseReason.ApplicationExitCall))
+    End Sub
+
+    Private Shared Function CierreCancelado(Forma As Form, Motivo As CloseReason) As Boolean
+        Dim Cierre As New FormClosingEventArgs(Motivo, False)
+        GetType(Form).GetMethod("OnFormClosing", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Forma, {Cierre})
+        Return Cierre.Cancel
+    End Function
+
+    <Fact>
+    Public Sub Informe_TextoRtfConSaltoDeLinea_ConservaSuFormato()
+        Using Caja As New RichTextBox
+            Dim Opc As Crypto.Mdl_General.Opc_Funciones
+            Assert.True(FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(0, Caja, "{\rtf1\ansi {\b negrita} normal}", Nothing, False, True, True, False, Opc))
+            Assert.StartsWith("negrita normal", Caja.Text)
+            Caja.Select(0, 1)
+            Assert.True(Caja.SelectionFont.Bold)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Cadenas_DelPrograma_CompararExtraerConcatenarYConvertir()
+        Assert.False(Crypto.Mdl_Cadenas.Fcn_CompareByteArrays(New Byte() {1, 2, 3}, 0, New Byte() {1, 2, 4}, 0, 0))
+        Assert.True(Crypto.Mdl_Cadenas.Fcn_CompareByteArrays(New Byte() {1, 2, 3}, 0, New Byte() {1, 2, 3}, 0, 0))
+        Dim Datos() As Byte = System.Text.Encoding.ASCII.GetBytes("ab,cd,ef")
+        Assert.Equal(System.Text.Encoding.ASCII.GetBytes("cd"), Crypto.Mdl_Cadenas.Fcn_ExtractByteArray(Datos, 2, 3, ","c, 0))
+        Assert.Equal(System.Text.Encoding.ASCII.GetBytes("ab,cd"), Crypto.Mdl_Cadenas.Fcn_ExtractByteArray(Datos, 0, 0, ","c, 2))
+        Assert.Equal(System.Text.Encoding.ASCII.GetBytes("cd,ef"), Crypto.Mdl_Cadenas.Fcn_ExtractByteArray(Datos, 0, 3, ","c, 5))
+        Dim Item As New ListViewItem("a") With {.ImageIndex = 2}
+        Item.SubItems.Add("b")
+        Assert.Equal("2|a|b", Crypto.Mdl_Cadenas.Fcn_RecConcatGrbListView(0, "|"c, Item, 0, 1, 1))
+        ' Los números de cada byte quedan separados
+        Assert.Equal("1;20;255;", Crypto.Mdl_Cadenas.Fcn_ArrayBytesToCommaString(New Byte() {1, 20, 255}))
+        Assert.Equal("1.20.255", Crypto.Mdl_Cadenas.Fcn_ArrayByteToDecimalToString(New Byte() {1, 20, 255}))
+        Assert.Equal(CSByte(-56), Crypto.Mdl_Cadenas.Fcn_ConvertBytetoSByte(200))
+        ' El modo 1 del temporizador vuelve a contar desde cero
+        Dim Reloj = Stopwatch.StartNew()
+        Thread.Sleep(200)
+        Crypto.Mdl_General.Fcn_Timer(Reloj, 1)
+        Assert.True(Reloj.ElapsedMilliseconds < 150)
     End Sub
 
     <Fact>
@@ -78,6 +120,8 @@ Public Class FormsTests
             Assert.EndsWith("Rep0001.txt", Ruta)
             Assert.False(Directory.Exists(Ruta))
             File.WriteAllText(Ruta, "informe")
+            ' La ruta compuesta sin reemplazos: la carpeta y el nombre del archivo
+            Assert.Equal("D:\salida\informe.txt", DFH.ComposeFilePath("C:\datos\informe.txt", "D:\salida"))
         Finally
             Directory.Delete(Carpeta, True)
         End Try
@@ -93,49 +137,72 @@ Public Class FormsTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub Popup_MuestraTituloYTexto_YSeCierraPorSuZonaDeCierre()
-        AppContext.AppConfig.PathSettings.MainFormType = GetType(Crypto.Frm_AcercaDe)
-        Dim Forma As Crypto.Cls_PopupForm = Nothing
-        Dim Imagen As Bitmap = Nothing
+    ' Muestra un popup en su propio hilo, con su propio bucle de mensajes. Cuando está a la vista lo
+    ' dibuja y hace clic en el aspa de su esquina superior derecha. Devuelve los ms que estuvo abierto.
+    Private Shared Function PopupCerradoConClic(Crear As Func(Of Crypto.Cls_Popup), ByRef Popup As Crypto.Cls_Popup, ByRef Forma As Crypto.Cls_PopupForm, ByRef Imagen As Bitmap) As Long
+        Dim F As Crypto.Cls_PopupForm = Nothing, I As Bitmap = Nothing, P As Crypto.Cls_Popup = Nothing, Fallo As Exception = Nothing
         Dim Vigia As New Thread(
             Sub()
                 Dim Limite = Now.AddSeconds(5)
-                Do While Now < Limite AndAlso (Forma Is Nothing OrElse Not Forma.Visible OrElse Not Forma.IsHandleCreated)
+                Do While Now < Limite AndAlso (F Is Nothing OrElse Not F.Visible OrElse Not F.IsHandleCreated)
                     Thread.Sleep(100)
-                    Forma = Application.OpenForms.OfType(Of Crypto.Cls_PopupForm)().FirstOrDefault()
+                    F = Application.OpenForms.OfType(Of Crypto.Cls_PopupForm)().FirstOrDefault()
                 Loop
-                If Forma Is Nothing Then Return
-                Forma.Invoke(Sub()
-                                 Imagen = New Bitmap(Forma.Width, Forma.Height)
-                                 Forma.DrawToBitmap(Imagen, New Rectangle(Point.Empty, Forma.Size))
-                                 ' Clic en el aspa de la esquina superior derecha
-                                 Dim Clic As New MouseEventArgs(MouseButtons.Left, 1, Forma.ClientSize.Width - 10, 9, 0)
-                                 For Each Metodo In {"OnMouseDown", "OnMouseUp"}
-                                     GetType(Control).GetMethod(Metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Forma, {Clic})
-                                 Next
-                             End Sub)
+                If F Is Nothing Then Return
+                F.Invoke(Sub()
+                             I = New Bitmap(F.Width, F.Height)
+                             F.DrawToBitmap(I, New Rectangle(Point.Empty, F.Size))
+                             Dim Clic As New MouseEventArgs(MouseButtons.Left, 1, F.ClientSize.Width - 10, 9, 0)
+                             For Each Metodo In {"OnMouseDown", "OnMouseUp"}
+                                 GetType(Control).GetMethod(Metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, {Clic})
+                             Next
+                         End Sub)
             End Sub)
         Vigia.Start()
-
-        ' Plantilla 3: título en DimGray y contenido en SlateGray sobre blanco; espera de 3000 ms.
-        ' El popup lleva su propio bucle de mensajes, en su propio hilo.
         Dim Reloj = Stopwatch.StartNew()
         Dim Hilo As New Thread(Sub()
-                                   Dim Popup As New Crypto.Cls_Popup(3, "", "Aviso", "Titulo del aviso", "Contenido del aviso", "")
+                                   Try
+                                       P = Crear()
+                                   Catch ex As Exception
+                                       Fallo = ex
+                                   End Try
                                End Sub)
         Hilo.Start()
         Assert.True(Hilo.Join(20000))
         Reloj.Stop()
         Vigia.Join()
+        Assert.Null(Fallo)
+        Popup = P : Forma = F : Imagen = I
+        Return Reloj.ElapsedMilliseconds
+    End Function
 
+    <Fact>
+    Public Sub Popup_MuestraTituloYTexto_YSeCierraPorSuZonaDeCierre()
+        AppContext.AppConfig.PathSettings.MainFormType = GetType(Crypto.Frm_AcercaDe)
+        Dim Popup As Crypto.Cls_Popup = Nothing, Forma As Crypto.Cls_PopupForm = Nothing, Imagen As Bitmap = Nothing
+
+        ' Plantilla 3: título en DimGray y contenido en SlateGray sobre blanco; espera de 3000 ms.
+        Dim Abierto = PopupCerradoConClic(Function() New Crypto.Cls_Popup(3, "", "Aviso", "Titulo del aviso", "Contenido del aviso", ""), Popup, Forma, Imagen)
         Assert.NotNull(Imagen)
         Dim Colores = From x In Enumerable.Range(0, Imagen.Width), y In Enumerable.Range(0, Imagen.Height) Select Imagen.GetPixel(x, y).ToArgb()
         Assert.Contains(Color.DimGray.ToArgb(), Colores)
         Assert.Contains(Color.SlateGray.ToArgb(), Colores)
         ' Cerrado por el clic, antes de que acabe su espera
-        Assert.True(Reloj.ElapsedMilliseconds < 3000, Reloj.ElapsedMilliseconds.ToString())
+        Assert.True(Abierto < 3000, Abierto.ToString())
         Assert.False(Forma.Visible)
+
+        ' Plantilla 1 sin sonido: el icono que no está entre los recursos se lee de la carpeta dada
+        Dim Carpeta = Path.Combine(Path.GetTempPath(), "pop_" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(Carpeta)
+        Try
+            Using Icono As New Bitmap(4, 4)
+                Icono.Save(Carpeta & "t7envelope.png", Imaging.ImageFormat.Png)
+            End Using
+            PopupCerradoConClic(Function() New Crypto.Cls_Popup(1, Carpeta, "Aviso", "Titulo", "Contenido", Nothing), Popup, Forma, Imagen)
+            Assert.NotNull(Popup.Image)
+        Finally
+            Directory.Delete(Carpeta, True)
+        End Try
     End Sub
 
 End Class

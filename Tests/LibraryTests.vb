@@ -1,3 +1,4 @@
+Imports System.IO.Compression
 Imports CG = Cls_Codificacion.Cls_Codificar_General
 
 ' Pasos de la librería tal como los llama el programa
@@ -60,6 +61,9 @@ Public Class LibraryTests
         Dim Otra As New Cls_Encriptar(0, Esb3, "otra")
         Otra.Fcn_EncTDes_Decrypt(0, Esb3, Cifrado)
         Assert.True(Esb3.ErrorFcn)
+
+        ' La cadena cifrada con Fcn_EncriptarSt vuelve con Fcn_DesencriptarSt
+        Assert.Equal("cadena de prueba", CG.Fcn_DesencriptarSt(CG.Fcn_EncriptarSt("cadena de prueba")))
     End Sub
 
     <Fact>
@@ -82,6 +86,48 @@ Public Class LibraryTests
         Dim Vuelta As String = Path.Combine(Base, "b.txt")
         Assert.True(CG.Fcn_DecompressFileStream(0, 1, 0, Err, Comprimido, Vuelta))
         Assert.Equal("contenido del archivo", File.ReadAllText(Vuelta))
+
+        ' Zip con una carpeta y un archivo en una subcarpeta que aún no existe
+        Dim Zip As String = Path.Combine(Base, "c.zip")
+        Using Z = ZipFile.Open(Zip, ZipArchiveMode.Create)
+            Z.CreateEntry("vacia/")
+            Using W As New StreamWriter(Z.CreateEntry("sub/a.txt").Open())
+                W.Write("uno")
+            End Using
+        End Using
+        Dim Destino As String = Path.Combine(Base, "zip")
+        Assert.True(CG.Fcn_DecompressFileStream(0, 2, 0, Err, Zip, Destino), Err)
+        Assert.True(Directory.Exists(Path.Combine(Destino, "vacia")))
+        Assert.Equal("uno", File.ReadAllText(Path.Combine(Destino, "sub", "a.txt")))
+        ' Un archivo que no se puede extraer (hay una carpeta con su nombre) hace fallar la descompresión
+        Dim Ocupado As String = Path.Combine(Base, "ocupado")
+        Directory.CreateDirectory(Path.Combine(Ocupado, "sub", "a.txt"))
+        Assert.False(CG.Fcn_DecompressFileStream(0, 2, 0, Err, Zip, Ocupado))
+        Assert.Contains("sub/a.txt", Err)
         Directory.Delete(Base, True)
+    End Sub
+
+    <Fact>
+    Public Sub Cadenas_CompararExtraerConcatenarYConvertir()
+        ' Arreglos enteros (largo 0): iguales solo con el mismo contenido
+        Assert.False(Mdl_Cadenas.Fcn_CompareByteArrays(New Byte() {1, 2, 3}, 0, New Byte() {1, 2, 4}, 0, 0))
+        Assert.True(Mdl_Cadenas.Fcn_CompareByteArrays(New Byte() {1, 2, 3}, 0, New Byte() {1, 2, 3}, 0, 0))
+        ' Un tramo por largo, otro hasta el segundo separador y otro que llega al final sin alcanzarlo
+        Dim Datos() As Byte = Text.Encoding.ASCII.GetBytes("ab,cd,ef")
+        Assert.Equal(Text.Encoding.ASCII.GetBytes("cd"), Mdl_Cadenas.Fcn_ExtractByteArray(Datos, 2, 3, ","c, 0))
+        Assert.Equal(Text.Encoding.ASCII.GetBytes("ab,cd"), Mdl_Cadenas.Fcn_ExtractByteArray(Datos, 0, 0, ","c, 2))
+        Assert.Equal(Text.Encoding.ASCII.GetBytes("cd,ef"), Mdl_Cadenas.Fcn_ExtractByteArray(Datos, 0, 3, ","c, 5))
+        ' La fila con el índice de imagen lleva un solo separador tras él
+        Dim Item As New ListViewItem("a") With {.ImageIndex = 2}
+        Item.SubItems.Add("b")
+        Assert.Equal("2|a|b", Mdl_Cadenas.Fcn_RecConcatGrbListView(0, "|"c, Item, 0, 1, 1))
+        Assert.Equal(CSByte(-56), Mdl_Cadenas.Fcn_ConvertBytetoSByte(200))
+        ' El código de idioma sigue a su valor de Idiomas
+        Assert.Equal({"es", "en", "ca"}, {Idiomas.ESP, Idiomas.ENG, Idiomas.CAT}.Select(Function(i) CStr(Mdl_General.Idiomas_Array(7).GetValue(i))).ToArray())
+        ' Iniciar vuelve a contar desde cero
+        Dim Reloj = Stopwatch.StartNew()
+        Threading.Thread.Sleep(200)
+        Mdl_General.Fcn_Timer(Reloj, TimerFcn.Iniciar)
+        Assert.True(Reloj.ElapsedMilliseconds < 150)
     End Sub
 End Class

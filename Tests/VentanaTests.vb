@@ -79,6 +79,36 @@ Public Class VentanaTests
     End Sub
 
     <Fact>
+    Public Sub Carga_MuestraLaPrioridadLeida()
+        MH.Prioridad = 2
+        Dim Otra As New Frm_Codifica
+        Try
+            GetType(Frm_Codifica).GetMethod("LoadForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Otra, Nothing)
+            Assert.Equal(2, Otra.Opc_GenPrioridadComboBox.SelectedIndex)
+        Finally
+            PS.ExitConfirmed = True
+            Otra.Close()
+            PS.ExitConfirmed = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Detener_DevuelveElCursorDesdeElHiloDeLaVentana()
+        Ventana.Show()
+        Ventana.Cursor = Cursors.WaitCursor
+        Dim Hilo As Integer = -1
+        AddHandler Ventana.CursorChanged, Sub() Hilo = Threading.Thread.CurrentThread.ManagedThreadId
+        Ventana.Fcn_Detener(0)
+        Dim Limite = Now.AddSeconds(5)
+        Do While Ventana.Cursor IsNot Cursors.Default AndAlso Now < Limite
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+        Assert.Equal(Cursors.Default, Ventana.Cursor)
+        Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, Hilo)
+    End Sub
+
+    <Fact>
     Public Sub Codificar_Escribir_Prioridad_Idioma_SeDetienenEnLaCadenaOculta()
         Assert.Contains("#30062", Assert.Throws(Of MissingMemberException)(Sub() Llamar("Fcn_Codificar")).Message)
         Assert.Contains("#39022", Assert.Throws(Of MissingMemberException)(Sub() Ventana.Opc_CodOrigenRichTextBox.Text = "Hola").Message)

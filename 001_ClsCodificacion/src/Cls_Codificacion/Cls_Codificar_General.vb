@@ -808,7 +808,12 @@ evitando problemas con la codificación de porcentaje y la decodificación desde
 
                     Try
                         Using GZip As New GZipStream(MS, CompressionMode.Decompress)
-                            GZip.Read(Buffer, 0, Buffer.Length)
+                            'Una lectura puede devolver menos bytes: se lee hasta llenar el buffer
+                            Dim Leidos As Integer = 0, Leido As Integer
+                            Do
+                                Leido = GZip.Read(Buffer, Leidos, Buffer.Length - Leidos)
+                                Leidos += Leido
+                            Loop While Leido > 0 AndAlso Leidos < Buffer.Length
                         End Using
                     Catch ex As Exception
                         EncodeStringByte.ErrorFcn = True
@@ -986,8 +991,10 @@ evitando problemas con la codificación de porcentaje y la decodificación desde
                                 If Not Directory.Exists(NewFile) Then
                                     Directory.CreateDirectory(NewFile)
                                 End If
+                            Else
+                                Directory.CreateDirectory(Path.GetDirectoryName(NewFile))
+                                entry.ExtractToFile(NewFile, True)
                             End If
-                            entry.ExtractToFile(NewFile, True)
                         Catch ex As Exception
                             Dim Mensaje As String
                             Mensaje = "Error in the Function: Fcn_CompressFile: a problem appeared at the time of deleting a file to the destination: " & entry.FullName & " and storage in: " & destFile
@@ -1011,6 +1018,9 @@ evitando problemas con la codificación de porcentaje y la decodificación desde
             End If
             Return False
         End Try
+
+        'Un archivo del Zip que no se pudo extraer deja su error en ErrorMens
+        If ErrorMens <> "" Then Return False
 
         Valor = "Archivos Descomprimidos OK: " & destFile
 
@@ -1222,9 +1232,12 @@ evitando problemas con la codificación de porcentaje y la decodificación desde
     End Sub
 
 
+    'Clave y vector de Fcn_EncriptarSt y Fcn_DesencriptarSt, los mismos durante toda la ejecucion
+    Private Shared ProviderSt As New TripleDESCryptoServiceProvider
+
     Public Shared Function Fcn_EncriptarSt(ByVal plaintext As String) As String 'Encripta una cadena devuelve una cadena
         Dim stream = New MemoryStream
-        Dim provider As New TripleDESCryptoServiceProvider
+        Dim provider As TripleDESCryptoServiceProvider = ProviderSt
         Dim bytes = UnicodeEncoding.Unicode.GetBytes(plaintext)
         Dim cryptstream As New CryptoStream(stream, provider.CreateEncryptor, CryptoStreamMode.Write)
         cryptstream.Write(bytes, 0, bytes.Length)
@@ -1234,7 +1247,7 @@ evitando problemas con la codificación de porcentaje y la decodificación desde
 
     Public Shared Function Fcn_DesencriptarSt(ByVal encryptedtext As String) As String 'desencripta una cadena y devuelve una cadena
         Dim stream = New MemoryStream
-        Dim provider As New TripleDESCryptoServiceProvider
+        Dim provider As TripleDESCryptoServiceProvider = ProviderSt
         Dim bytes = Convert.FromBase64String(encryptedtext)
         Dim cryptstream As New CryptoStream(stream, provider.CreateDecryptor, CryptoStreamMode.Write)
         cryptstream.Write(bytes, 0, bytes.Length)

@@ -51,6 +51,7 @@ Namespace Cls_Codificacion
         Public Sub Fcn_EncTDes_Passwortokeyiv(ByVal Idioma As Integer, ByRef EncodeStringByte As Cls_Codificar_General.EncodeStringByte, _
                                               ByVal Password As String)
             Dim Estado As CryptoState = EncTDes_Struct
+            Cls_Codificar_General.Fcn_EncodeStringByteIni(EncodeStringByte)
             Fcn_EncTDes_Ini()
             Try
                 Estado.PassWord = Password
@@ -154,18 +155,25 @@ Namespace Cls_Codificacion
             Cls_Codificar_General.Fcn_EncodeStringByteIni(EncodeStringByte)
             Fcn_EncTDes_Ini()
             If input Is Nothing Then UsarInput = False
-            Dim mput() As Byte
-            If UsarInput = True Then
-                mput = input
-            Else : mput = Convert.FromBase64String(text)
-            End If
-            Fcn_EncTDes_Crypt(Idioma, EncodeStringByte, 2, mput, TripleDes.CreateDecryptor(xEncTDes.key, xEncTDes.Iv))
-            If EncodeStringByte.ErrorFcn = True Then Exit Sub
-            EncodeStringByte.Texto = UTF8.GetString(EncodeStringByte.Bytes)
+            Try
+                Dim mput() As Byte
+                If UsarInput = True Then
+                    mput = input
+                Else : mput = Convert.FromBase64String(text)
+                End If
+                Fcn_EncTDes_Crypt(Idioma, EncodeStringByte, 2, mput, TripleDes.CreateDecryptor(xEncTDes.key, xEncTDes.Iv))
+                If EncodeStringByte.ErrorFcn = True Then Exit Sub
+                EncodeStringByte.Texto = UTF8.GetString(EncodeStringByte.Bytes)
+            Catch ex As Exception
+                EncodeStringByte.ErrorFcn = True : EncodeStringByte.ErrorExcp = ex : EncodeStringByte.ErrorCod = 1
+                EncodeStringByte.ErrorMensaje = "Decrypt ( " & ex.HResult & " ) " & ex.Message
+                Cls_Codificar_General.Fcn_EncodeStringByteError(EncodeStringByte, EncodeStringByte.ErrorMensaje, ex, True, False)
+            End Try
         End Sub
 
         Private Sub Fcn_EncTDes_Crypt(ByVal Idioma As Integer, ByRef EncodeStringByte As Cls_Codificar_General.EncodeStringByte, ByVal Crypter As Integer, _
                                       ByVal input() As Byte, ByVal Transform As ICryptoTransform)
+            Cls_Codificar_General.Fcn_EncodeStringByteIni(EncodeStringByte)
             Try
                 Dim msEncDes As New MemoryStream
                 Dim csEncDes As New CryptoStream(msEncDes, Transform, CryptoStreamMode.Write)

@@ -155,9 +155,10 @@ Public Module Mdl_Cadenas
         End Try
     End Function
 
-    Function Fcn_ConvertBytetoSByte(ByVal ByteVal As Byte) As Byte
+    Function Fcn_ConvertBytetoSByte(ByVal ByteVal As Byte) As SByte
         Try
-            Fcn_ConvertBytetoSByte = Convert.ToSByte(ByteVal)
+            'Los valores de 128 a 255 pasan a -128 a -1
+            Fcn_ConvertBytetoSByte = Convert.ToSByte(CInt(ByteVal) - If(ByteVal > 127, 256, 0))
         Catch ex As Exception
             Fcn_ConvertBytetoSByte = 0
         End Try
@@ -283,6 +284,7 @@ Public Module Mdl_Cadenas
 
         If BufferLen = 0 And Offset1 = 0 And Offset2 = 0 Then
             If ColSize1 <> ColSize2 Then Return False
+            BufferLen = ColSize1
         End If
 
         ColIndex2 = Offset2 - 1
@@ -309,15 +311,15 @@ Public Module Mdl_Cadenas
         If BufferLen = 0 And Separador <> "" Then _
             TodoOK = True
 
-        For ColIndex = Offset To Buffer.Length
+        For ColIndex = Offset To Buffer.Length - 1
             Final = False
             If TodoOK Then
-                If Buffer.GetValue(ColIndex) = Separador Then
+                If Buffer(ColIndex) = AscW(Separador) Then
                     SeparadorCount += 1
                     If SeparadorLimite > 0 And SeparadorCount >= SeparadorLimite Then _
                         Exit For
-                    Final = True
                 End If
+                Final = True
             Else
                 If ColIndexResul + 1 <= BufferLen Then
                     Final = True
@@ -327,8 +329,9 @@ Public Module Mdl_Cadenas
             End If
 
             If Final Then
-                ColIndexResul += 1
                 ReDim Preserve Result(ColIndexResul)
+                Result(ColIndexResul) = Buffer(ColIndex)
+                ColIndexResul += 1
             End If
         Next
         Return Result
@@ -423,7 +426,7 @@ Public Module Mdl_Cadenas
 
         If ColImageInc = 1 Then
             Fcn_ImageIndex = listViewItem.ImageIndex
-            Fcn_CamposExtra = Fcn_ImageIndex.ToString & Separador
+            Fcn_CamposExtra = Fcn_ImageIndex.ToString
         End If
 
         For Fcn_Col = ColIni To ColFin

@@ -13,7 +13,7 @@ Public Module Mdl_General
                                        New Integer() {0, 1, 2, 3, 4, 5},
                                        New String() {"", "", "", "", "", ""},
                                        New String() {"", "", "", "", "", ""},
-                                       New String() {"", "es", "en", "de", "it", "fr"},
+                                       New String() {"es", "en", "ca", "de", "it", "fr"},
                                        New String() {"Ningun Problema", "No hay problema", "Tot correcte", "Kein Problematy", "Tutti unito", "Tout le rejoindre"},
                                        New String() {"Sentencia no soportada", "Sentence not supported", "Sentencia no valida encara", "Setzt nicht unterstützt durch", "Frase non supporto", "Peine pas appui"}}
     '''<Resumen>
@@ -197,8 +197,8 @@ Public Module Mdl_General
         End Try
     End Sub
     Public Function Fcn_EmailValidar(ByVal sMail As String) As Boolean
-        ' A match anywhere in sMail is enough, since the pattern has no start or end anchors.
-        Return Regex.IsMatch(sMail, "[-0-9a-z.+_]+@[-0-9a-z.+_]+.[a-z]{2,4}")
+        ' The whole of sMail must match, in upper or lower case.
+        Return Regex.IsMatch(sMail, "^[-0-9a-z.+_]+@[-0-9a-z.+_]+\.[a-z]{2,4}$", RegexOptions.IgnoreCase)
     End Function
     ''' <Resumen>
     ''' Convierte el tamaño en "bytes" de un archivo a formato amigable Bytes, Kb, Mb, Gb, Tb
@@ -249,7 +249,7 @@ Public Module Mdl_General
         Return h
     End Function
     Public Function Fcn_checkIfValueIsDecimal(ByVal value As String) As String
-        If value.Contains(".") Then
+        If value.Contains(Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator) Then
             ' "#.#" keeps at most one decimal and drops a trailing zero: 1.5 gives "1.5", 2.04
             ' gives "2".
             Return CDbl(value).ToString("#.#")
@@ -299,9 +299,8 @@ Public Module Mdl_General
             Form.BringToFront()
             Form.Refresh()
 
-            ' Any exception here, including from the late-bound Stop, is swallowed and skips the
-            ' cursor reset below.
-            Var_Timer_FrmActiveExists.Stop()
+            ' Any exception here is swallowed and skips the cursor reset below.
+            If Var_Timer_FrmActiveExists IsNot Nothing Then Var_Timer_FrmActiveExists.Stop()
             Form.Cursor = Cursors.Default
         Catch ex As Exception
         End Try
@@ -360,6 +359,7 @@ Public Module Mdl_General
             If Condicion Then Exit Do
             If TiempoEntreComprobaciones > 0 Then Threading.Thread.Sleep(TiempoEntreComprobaciones)
         Loop Until Fcn_TimeDifSecs(1, FechaInicial, Nothing) >= TiempodeEspera
+        returnValue = Condicion
         Fcn_SleepCon = returnValue
     End Function
     Private Sub Sub_SleepCon(ByRef Condicion As Boolean, ByVal Milliseconds As Long)
@@ -381,9 +381,8 @@ Public Module Mdl_General
         Try
             If Modo = TimerFcn.Iniciar Or Modo = TimerFcn.Parar Then
                 If TheTimer IsNot Nothing AndAlso TheTimer.IsRunning Then TheTimer.Stop()
-                ' Start resumes a stopped Stopwatch rather than resetting it, so elapsed time
-                ' keeps accumulating across stop and start.
-                If Modo = TimerFcn.Iniciar Then TheTimer.Start()
+                ' Iniciar starts again from zero.
+                If Modo = TimerFcn.Iniciar Then TheTimer.Restart()
             End If
         Catch ex As Exception
         End Try

@@ -121,8 +121,15 @@ Module UiHelpers
         frm1.Filter = "Documento formato enriquecido de texto (*.rtf)|*.rtf|Archivos de texto (*.txt)|*.txt|Todos los archivos (*.*)|*.*"
         If frm1.ShowDialog() = DialogResult.OK Then
             LoadRtfFromDialog = True
-            ' Returns True on OK even when Rtxt is Nothing.
-            If Rtxt IsNot Nothing Then Rtxt.LoadFile(frm1.FileName, RichTextBoxStreamType.RichText)
+            ' Returns True on OK even when Rtxt is Nothing. A file that is not rich text, such as
+            ' a .txt the filter offers, is loaded as plain text.
+            If Rtxt IsNot Nothing Then
+                Try
+                    Rtxt.LoadFile(frm1.FileName, RichTextBoxStreamType.RichText)
+                Catch ex As ArgumentException
+                    Rtxt.LoadFile(frm1.FileName, RichTextBoxStreamType.PlainText)
+                End Try
+            End If
         End If
         frm1.FileName = nameFile
         frm1.DefaultExt = ""
@@ -153,7 +160,7 @@ Module UiHelpers
                         FrtxtRText.Text += xTRText
                     End If
                 End If
-                If faddFinLinea Then FrtxtRText.Text += vbCrLf
+                If faddFinLinea Then FrtxtRText.AppendText(vbCrLf)
                 If ScrollUp = True Then FrtxtRText.SelectionStart = 0 Else FrtxtRText.SelectionStart = FrtxtRText.TextLength
                 FrtxtRText.ScrollToCaret()
                 ' Update repaints at once, so the log shows during long work on the UI thread.
@@ -161,6 +168,7 @@ Module UiHelpers
             End If
         Catch ex As Exception
             Dim HRLastError As Integer = System.Runtime.InteropServices.Marshal.GetHRForException(ex)
+            Resultado = False : pOpc_Funciones.ErrorFcn = True
             pOpc_Funciones.ErrorMensaje = "Ha Ocurrido un error al ingreso del Texto [Fcn_RichTextBox_AddTexto]" : If pAccionPanatalla = 1 Then pOpc_Funciones.ErrorMensaje = "Ha occurido un error al introducir el Texto [Fcn_RichTextBox_AddTexto]"
             pOpc_Funciones.ErrorMensaje += (" :: Error ( " & HRLastError & " ): " & vbCrLf + ex.ToString())
             If pOpc_Funciones.ErrorMensajesObj IsNot Nothing Then pOpc_Funciones.ErrorMensajesObj.Text += pOpc_Funciones.ErrorMensaje : pOpc_Funciones.ErrorMensajesObj.Update()

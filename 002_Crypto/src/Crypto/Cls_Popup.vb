@@ -683,7 +683,7 @@ Public Class Cls_Popup
 
 #Region "******* Cargar Sonido *******"
 
-        If Me.Sound.Length > 0 Then
+        If Len(Me.Sound) > 0 Then
             Try
                 ' Any exception from playing the embedded resource leads to the file fallback.
                 ' Audio.Play with only a path also plays in the background.
@@ -736,7 +736,7 @@ Public Class Cls_Popup
 
         'Images
         Me.ImagePath = ""
-        Me.ImageExt = ".png"
+        Me.ImageExt = "png"
         Me.SoundExt = ""
         Me.TextPadding = New Padding(5)
 
@@ -763,7 +763,7 @@ Public Class Cls_Popup
         Me.ImageFlagName = "outlook_pin_up"
         Me.ImageFlagSize = New Drawing.Size(16, 16)
         Me.ImageFlagPosition = New Point(10, 42)
-        Me.ImageActionRectangle = New Rectangle(8, 41, 24, 60)
+        Me.ImageFlagRectangle = New Rectangle(8, 41, 24, 60)
 
         'Image/Buttons/Action
         Me.ImageActionName = "outlook_options"

@@ -23,9 +23,9 @@ Public Class Frm_AcercaDe
     Private Sub Frm_AcercaDe_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
         Me.Hide()
-        ' Cancelling keeps the form undisposed, so the same instance can be shown again. This
-        ' happens for every close request, whatever e.CloseReason is.
-        e.Cancel = True
+        ' Cancelling the user's close keeps the form undisposed, so the same instance can be shown
+        ' again. Closing for application exit or shutdown goes ahead.
+        If e.CloseReason = CloseReason.UserClosing Then e.Cancel = True
 
     End Sub
 

@@ -9,8 +9,7 @@ Partial Public Class Frm_Codifica
 
     ''' <summary>
     ''' Encodes or decodes the typed text or each selected file in turn, using the options on the
-    ''' form. A failed input check leaves through Exit Sub, so the closing Fcn_Detener(0) is not
-    ''' reached on that path.
+    ''' form. A failed input check also clears the busy state with Fcn_Detener(0) before it leaves.
     ''' </summary>
     Public Sub Fcn_Codificar()
         '********************************************************************************************
@@ -281,6 +280,7 @@ Partial Public Class Frm_Codifica
                     If _encoder2.ErrorMensajesObj IsNot Nothing Then
                         Call WriteEncodedText(_encoder2.ErrorMensajesObj, Error_mensaje, Nothing, True, True, False, False)
                     End If
+                    Fcn_Detener(0)
                     Exit Sub
                 End If
 
@@ -302,7 +302,7 @@ Partial Public Class Frm_Codifica
                     ' Result view and buttons are refreshed only for text and folder sources.
                     Call UpdateCharacterCount(Lbl_DestinoBytesV, Txt_Destino, CInt(Cbo_InfoDes.SelectedIndex))
                     Txt_Origen.SelectionStart = 0
-                    Txt_Destino.SelectionLength = 0
+                    Txt_Origen.SelectionLength = 0
                     Btn_OrigenDeleteSelected.Enabled = False
                     Txt_Destino.SelectionStart = 0
                     Txt_Destino.SelectionLength = 0

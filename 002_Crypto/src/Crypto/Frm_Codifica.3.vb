@@ -7,13 +7,24 @@ Partial Public Class Frm_Codifica
 
     Public Sub Fcn_Detener(ByVal Modo As Integer)
 
-        ' Returns at once; the stop work runs on a new thread, so the caller is not blocked while
-        ' the session resets.
+        ' Returns at once; the stop work starts on a new thread, so the caller is not blocked while
+        ' it waits for the running process, and goes on in the form's thread.
         Call New System.Threading.Thread(AddressOf Fcn_Detener_Ini).Start(Modo)
 
     End Sub
 
     Public Sub Fcn_Detener_Ini(ByVal Modo As Integer)
+
+        ' The wait stays on this thread; the report, status and cursor are the form's, so the rest
+        ' runs on the form's thread.
+        If Me.InvokeRequired Then
+            If Modo = 1 AndAlso AppContext.AppConfig.ModoEspera Then IsTrueValue(AppContext.AppConfig.PathSettings.Proceso)
+            Try
+                Me.Invoke(New Action(Of Integer)(AddressOf Fcn_Detener_Ini), Modo)
+            Catch exObj As System.ObjectDisposedException
+            End Try
+            Exit Sub
+        End If
 
         Try
 

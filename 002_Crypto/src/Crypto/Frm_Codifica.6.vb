@@ -212,11 +212,13 @@ Partial Public Class Frm_Codifica
         Document.Io.DocumentFileHelper.HasError = False
         uRcHfV6cwUspnZ1iYO.Mdl_ArchivoSeguridad.DeserializeRecord(fsConfig)
         If Document.Io.DocumentFileHelper.HasError Then
+            fsConfig.Close()
             Return
         End If
 
         datosConfig = uRcHfV6cwUspnZ1iYO.Mdl_ArchivoSeguridad.DeserializeLicense(fsConfig)
         If Document.Io.DocumentFileHelper.HasError Then
+            fsConfig.Close()
             Return
         End If
 

@@ -159,7 +159,7 @@ Partial Public Class Frm_Codifica
         ResetSession()
         Me.Cursor = Cursors.Default
         Application.DoEvents()
-        Fcn_ImportadeFile = OpcFcn.ErrorFcn
+        Fcn_ImportadeFile = Not OpcFcn.ErrorFcn
     End Function
 
 #End Region

@@ -72,7 +72,6 @@ Partial Public Class Frm_Codifica
             AppConfig.PathSettings.Contador = 0
             AppConfig.PathSettings.Actualizando = 0
 
-            AppConfig.ModeHolder.Prioridad = 5
             IsIntegerInRange(AppConfig.ModeHolder.Idioma, 0, AppConfig.ModeHolder.Prioridad)
 
             ' Actualizando is 1 only while the combo index is assigned from code, and it goes back
@@ -167,12 +166,12 @@ Partial Public Class Frm_Codifica
             If LicenseModule.LicenseType = 0 Then
                 ' The entry is added back only when it is missing, so repeated loads keep the list
                 ' at three items.
+                _TS = StringLookup.GetString(32850)
+                If AppConfig.ModeHolder.Idioma = 1 Then _TS = StringLookup.GetString(38846)
                 If GetInfoOriComboBox(Me).Items.Count < 3 Then
                     GetInfoOriComboBox(Me).Items.Add(_TS)
                 End If
                 GetOrigenArchivoButton(Me).Enabled = True
-                _TS = StringLookup.GetString(32850)
-                If AppConfig.ModeHolder.Idioma = 1 Then _TS = StringLookup.GetString(38846)
             End If
 
             '=== Actualizar Modulo

@@ -20,15 +20,15 @@ Public Class Frm_Mens
     End Sub
 
     ''' <summary>
-    ''' Every close request is cancelled without checking the reason, so the instance is never
-    ''' disposed by closing and can be shown again.
+    ''' The user's close request is cancelled, so the instance is not disposed by closing and can
+    ''' be shown again. Closing for application exit or shutdown goes ahead.
     ''' </summary>
     Private Sub Frm_Detallesexcepción_FormClosing(e As Object, o As FormClosingEventArgs) Handles Me.FormClosing
 
         '''''' Cancelamos el cierre del formulario, esto para reutilizar el mismo objeto y no
         '''''' dar tanto trabajo al recolector de basura
 
-        o.Cancel = True
+        If o.CloseReason = CloseReason.UserClosing Then o.Cancel = True
 
     End Sub
 

@@ -127,7 +127,7 @@ Public Module Mdl_Cadenas
 
         Response = ""
         For Each AByte In ArryByte
-            Response = String.Format("{0}{1}", Response, AByte)
+            Response = String.Format("{0}{1};", Response, AByte)
         Next
         Return Response
     End Function
@@ -143,7 +143,7 @@ Public Module Mdl_Cadenas
         Do While i < ArrayByte.Length
             Dcm = Fcn_ConvertByteDecimal(ArrayByte(i))
             If OutPut.Length > 0 Then
-                OutPut = OutPut & ""
+                OutPut = OutPut & "."
             End If
             OutPut = OutPut & Dcm.ToString
             i += 1
@@ -183,10 +183,11 @@ Public Module Mdl_Cadenas
             Return Response
         End Try
     End Function
-    Public Function Fcn_ConvertBytetoSByte(ByVal ByteVal As Byte) As Byte
-        Dim Response As Byte
+    Public Function Fcn_ConvertBytetoSByte(ByVal ByteVal As Byte) As SByte
+        Dim Response As SByte
         Try
-            Response = System.Convert.ToSByte(ByteVal)
+            ' 128 to 255 become -128 to -1
+            Response = System.Convert.ToSByte(CInt(ByteVal) - If(ByteVal > 127, 256, 0))
             Return Response
         Catch ex As Exception
             Response = 0
@@ -321,6 +322,7 @@ Public Module Mdl_Cadenas
         Len1 = Buffer1.Length
         Len2 = Buffer2.Length
         If BufferLen = 0 And Offset1 = 0 And Offset2 = 0 And Len1 <> Len2 Then Return False
+        If BufferLen = 0 And Offset1 = 0 And Offset2 = 0 Then BufferLen = Len1
 
         i2 = Offset2 - 1
         For i1 = Offset1 To BufferLen + Offset1 - 1
@@ -349,22 +351,23 @@ Public Module Mdl_Cadenas
             Salto1 = True
         End If
 
-        For i1 = Offset To Buffer.Length
+        For i1 = Offset To Buffer.Length - 1
             Salto2 = False
             If Salto1 Then
-                If Buffer.GetValue(i1) = Separador Then
+                If Buffer(i1) = AscW(Separador) Then
                     NumSep += 1
                     If SeparadorLimite > 0 And NumSep >= SeparadorLimite Then Exit For  '''' separador limite
-                    Salto2 = True
                 End If
+                Salto2 = True
             Else
                 If IgS + 1 > BufferLen Then Exit For
                 Salto2 = True
             End If
 
             If Salto2 Then
-                IgS += 1
                 ReDim Preserve RetArray(IgS)
+                RetArray(IgS) = Buffer(i1)
+                IgS += 1
             End If
         Next
 
@@ -475,7 +478,7 @@ Public Module Mdl_Cadenas
         RetStr = ""
         If ColImageInc = 1 Then
             ImageIndex = listViewItem.ImageIndex
-            RetStr = ImageIndex.ToString & CStr(Separador)
+            RetStr = ImageIndex.ToString
         End If
 
         For i = ColIni To ColFin

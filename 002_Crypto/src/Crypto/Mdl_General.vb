@@ -122,7 +122,7 @@ Public Module Mdl_General
                 If (ModoVs = 4) Or (ModoVs = 6) Or (ModoVs = 7) Or (ModoVs = 8) Or AppContext.AppConfig.LeerModoDebug = 1 Then
                     If RichTextBox IsNot Nothing Then
                         With RichTextBox                        'Mostrar mensaje
-                            .AppendText(Tiempo.ToString("hh:mm:ss.fff") & Cls_General.sSeparador & MensajeOrg2 & Cls_General.sSeparador2)
+                            .AppendText(Tiempo.ToString("HH:mm:ss.fff") & Cls_General.sSeparador & MensajeOrg2 & Cls_General.sSeparador2)
                             .SelectionStart = .TextLength
                             .ScrollToCaret()
                             .Update()
@@ -140,7 +140,7 @@ Public Module Mdl_General
                             ' Unlike the main box, the whole Text is reassigned here, which drops
                             ' any existing formatting and rewrites the full content on every
                             ' message.
-                            .Text = .Text & Tiempo.ToString("hh:mm:ss.fff") & Cls_General.sSeparador & MensajeEx2 & Cls_General.sSeparador2
+                            .Text = .Text & Tiempo.ToString("HH:mm:ss.fff") & Cls_General.sSeparador & MensajeEx2 & Cls_General.sSeparador2
                             .SelectionStart = .TextLength
                             .ScrollToCaret()
                             .Update()
@@ -259,12 +259,12 @@ Public Module Mdl_General
         Try
             Form.StartPosition = FormStartPosition.CenterParent
             ' Centres on the primary screen's working area, overriding CenterParent. An exception
-            ' skips the remaining steps silently.
+            ' skips the remaining steps silently; with no helper object set the cursor is still reset.
             Form.Left = (Screen.PrimaryScreen.WorkingArea.Width - Form.Width) / 2
             Form.Top = (Screen.PrimaryScreen.WorkingArea.Height - Form.Height) / 2
             Form.BringToFront()
             Form.Refresh()
-            ObjetoAuxiliar.Ejecutar()
+            If ObjetoAuxiliar IsNot Nothing Then ObjetoAuxiliar.Ejecutar()
             Form.Cursor = Cursors.Default
         Catch ex As Exception
         End Try
@@ -320,12 +320,11 @@ Public Module Mdl_General
 
     ''' <summary>
     ''' TiempodeEspera is in whole seconds, and the rounded elapsed time can end the wait early:
-    ''' with 1 it stops once more than 0.5 s has passed. Always returns Nothing, so a met condition
-    ''' and a timeout look the same. With TiempoEntreComprobaciones &lt;= 0 the loop spins without
-    ''' sleeping.
+    ''' with 1 it stops once more than 0.5 s has passed. Returns True when the condition was met and
+    ''' False on a timeout. With TiempoEntreComprobaciones &lt;= 0 the loop spins without sleeping.
     ''' </summary>
     Public Function Fcn_SleepCon(ByRef Condicion As Boolean, TiempodeEspera As Int64, Optional TiempoEntreComprobaciones As Int32 = 100) As Object
-        Fcn_SleepCon = Nothing
+        Fcn_SleepCon = True
         Dim Tiempo As DateTime
         Fcn_TimeDifSecs(0, Tiempo, Nothing)
         Do
@@ -335,6 +334,7 @@ Public Module Mdl_General
                 Threading.Thread.Sleep(TiempoEntreComprobaciones)
             End If
         Loop Until Fcn_TimeDifSecs(1, Tiempo, Nothing) >= TiempodeEspera
+        Fcn_SleepCon = Condicion
     End Function
 
     Private Sub Fcn_SleepNoUI(ByRef ExitProc As Boolean, Timeout As Long)    'No utilizarla, la he hecho para no bloquear el interfaz del usuario y no he encontrado forma de hacerla funcionar
@@ -360,10 +360,9 @@ Public Module Mdl_General
                     If TheTimer.IsRunning = True Then TheTimer.Stop()
                 End If
                 If Modo = 1 Then
-                    ' Start resumes a stopped Stopwatch without resetting it, so mode 1 keeps
-                    ' counting from the earlier elapsed time. With mode 1, a Nothing TheTimer
-                    ' throws and the exception is swallowed.
-                    TheTimer.Start()
+                    ' Mode 1 counts again from zero. With mode 1, a Nothing TheTimer throws and the
+                    ' exception is swallowed.
+                    TheTimer.Restart()
                 End If
             End If
         Catch ex As Exception

@@ -234,8 +234,8 @@ Namespace FormHelpers
                     End If
                     '---
                     If (Bool_NextLine = True) Then
-                        '---
-                        ObjRchTxt.Text = ObjRchTxt.Text & Separador_Nodo
+                        ' AppendText keeps the formatting of RTF loaded above.
+                        ObjRchTxt.AppendText(Separador_Nodo)
                         '---
                     End If
                     '---
@@ -254,10 +254,11 @@ Namespace FormHelpers
                 End If
                 '---
             Catch ex As Exception
-                ' The function still returns True. The failure is reported only through
+                ' The failure returns False, with opc_Fcn.ErrorFcn set and the details in
                 ' opc_Fcn.ErrorMensaje and ErrorMensajesObj.
                 Dim ErrHand As Integer = Marshal.GetHRForException(ex)
                 '---
+                opc_Fcn.ErrorFcn = True
                 opc_Fcn.ErrorMensaje = "Error Al Actualizar la descripción"
                 If (NroReg = 1) Then
                     opc_Fcn.ErrorMensaje = "Error Al Actualizar la descripción en modificación"
@@ -269,6 +270,7 @@ Namespace FormHelpers
                     '--- **hace que el texto se visualice
                     opc_Fcn.ErrorMensajesObj.Update()
                 End If
+                Return False
                 '---
             End Try
             '---

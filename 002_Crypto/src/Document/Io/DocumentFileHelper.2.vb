@@ -21,7 +21,7 @@ Partial Module DocumentFileHelper
         End If
         o = o & am
 
-        If aj IsNot Nothing Then
+        If Len(aj) > 0 Then
             If ak Is Nothing Then
                 ' A Nothing replacement drops every occurrence of aj instead of substituting it.
                 o = o.Replace(aj, "")

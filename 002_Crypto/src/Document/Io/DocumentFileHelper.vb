@@ -94,6 +94,8 @@ Namespace Document.Io
 
                     status.ErrorExcp = ex
 
+                    stream.Close()
+
                     status.ErrorMensaje = StringLookup.A4K10ZfUtj(16002) & filePath
 
                     If messageMode = 1 Then status.ErrorMensaje = StringLookup.A4K10ZfUtj(16058) & filePath
@@ -184,7 +186,7 @@ Namespace Document.Io
 
         End Function
 
-        Public Function TryCopyFile(ByVal messageMode As Integer, ByVal deleteSource As Integer, ByVal showMessages As Integer, ByVal sourcePath As Object, ByVal targetPath As Object, ByVal errorText As Object) As Boolean
+        Public Function TryCopyFile(ByVal messageMode As Integer, ByVal deleteSource As Integer, ByVal showMessages As Integer, ByVal sourcePath As Object, ByVal targetPath As Object, ByRef errorText As Object) As Boolean
 
             errorText = ""
 
