@@ -150,7 +150,7 @@ Namespace Document.Io
                     ' Nothing or empty text returns the initial status with no Mensaje set.
                     If text Is Nothing OrElse Len(text) < 1 Then Return status
 
-                    t85Tl7615scgIXrRn6Q(target, text)
+                    File.WriteAllText(target, text)
 
                 Else
 
@@ -158,7 +158,7 @@ Namespace Document.Io
                     ' reported through the Catch.
                     If DirectCast(data, Array).Length < 1 Then Return status
 
-                    kIUx7q6HO0T2VSatmiy(target, data)
+                    File.WriteAllBytes(target, data)
 
                 End If
 
@@ -246,11 +246,11 @@ Namespace Document.Io
 
                 ' When the length checked here is zero, nothing is loaded and the status comes
                 ' back without Mensaje or error.
-                If Len(hVOAEC68p5tKKYP6yHT(target)) >= 1 Then
+                If Len(target.Text) >= 1 Then
 
                     'Carga el archivo con formato enriquecido
 
-                    diRpG46nRgnp3qSdm57(target, filePath, RichTextBoxStreamType.RichText)
+                    target.SaveFile(filePath, RichTextBoxStreamType.RichText)
 
                     status.Mensaje = StringLookup.A4K10ZfUtj(16204) & filePath
 
@@ -294,9 +294,9 @@ Namespace Document.Io
 
             ' InStr is 1-based and returns 0 when not found. Either looked-up piece being present
             ' selects RichText; otherwise PlainText is kept.
-            Dim richPosition As Integer = InStr(hW0KLX62vUBk7fAeFBq(filePath), StringLookup.A4K10ZfUtj(16484))
+            Dim richPosition As Integer = InStr(Path.GetExtension(GetPathSegment(filePath, 2, 0)), StringLookup.A4K10ZfUtj(16484))
 
-            Dim otherPosition As Integer = InStr(hW0KLX62vUBk7fAeFBq(filePath), StringLookup.A4K10ZfUtj(16496))
+            Dim otherPosition As Integer = InStr(Path.GetExtension(GetPathSegment(filePath, 2, 0)), StringLookup.A4K10ZfUtj(16496))
 
             If richPosition > 0 Or otherPosition > 0 Then streamType = RichTextBoxStreamType.RichText
 
@@ -304,7 +304,7 @@ Namespace Document.Io
 
                 'Carga el contenido del archivo
 
-                iu4G6X6ak5Aar9I7B5b(target, filePath, streamType)
+                target.LoadFile(filePath, streamType)
 
                 status.Mensaje = StringLookup.A4K10ZfUtj(16508) & filePath
 
@@ -336,11 +336,11 @@ Namespace Document.Io
 
             Dim pattern As String
 
-            pattern = CStr(QiPJIn6jYEGyEbgk7H8(prefix, namePart, suffix))
+            pattern = prefix & namePart & suffix
 
             ' True when the lookup yields at least one entry for the pattern built from prefix,
             ' namePart and suffix.
-            If DirectCast(mbtuHW6DOBriKx11OOm(folderPath, pattern), Array).Length > 0 Then Return True
+            If Directory.GetFiles(folderPath, pattern).Length > 0 Then Return True
 
             Return False
 
