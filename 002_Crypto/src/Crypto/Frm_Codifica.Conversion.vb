@@ -5,8 +5,8 @@ Partial Public Class Frm_Codifica
     Private Sub OnLanguageChanged(sender As Object, e As EventArgs)
         ' Only a real change of language goes further, so picking the language already in use does
         ' not re-run the initializer or redo the layout.
-        If ConditionalObjectsNotEqual(AppContext.AppConfig.ModeHolder.SelectedLanguage, LateGetMember(InvokeDelegate(ControlHost, GetOpcCodConfIdiomaComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), False) Then
-            AppContext.AppConfig.ModeHolder.SelectedLanguage = ObjectToInteger(LateGetMember(InvokeDelegate(ControlHost, GetOpcCodConfIdiomaComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing))
+        If Operators.ConditionalCompareObjectNotEqual(AppContext.AppConfig.ModeHolder.SelectedLanguage, NewLateBinding.LateGet(ControlHost.Invoke(GetOpcCodConfIdiomaComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), False) Then
+            AppContext.AppConfig.ModeHolder.SelectedLanguage = Conversions.ToInteger(NewLateBinding.LateGet(ControlHost.Invoke(GetOpcCodConfIdiomaComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing))
             ' This runs before the encoder reads CurrentLanguage, so the encoder gets the language
             ' as it stands after initialization.
             InvokeHiddenInitializer()
@@ -20,39 +20,39 @@ Partial Public Class Frm_Codifica
         ' Every new source selection starts again from origin type 0, written to both the encoder
         ' and its combo box.
         _encoder2.InfoOrigen = 0
-        LateSetMember(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoOrigen}, Nothing, Nothing, False, True)
-        LateCallMember(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
+        NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoOrigen}, Nothing, Nothing, False, True)
+        NewLateBinding.LateCall(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
     End Sub
 
     Private Sub OnConversionRequested(sender As Object, e As EventArgs)
         ' Origin type 2 is swapped for the configured default origin first, so the checks below
         ' see the replaced value.
-        If ConditionalObjectsEqual(LateGetMember(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(2, Cls_Codificacion.Cls_Codificar_General.InfoOri), False) Then
-            LateSetMember(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {AppContext.AppConfig.PathSettings.DefaultOrigin}, Nothing, Nothing, False, True)
-            LateCallMember(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
+        If Operators.ConditionalCompareObjectEqual(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(2, Cls_Codificacion.Cls_Codificar_General.InfoOri), False) Then
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {AppContext.AppConfig.PathSettings.DefaultOrigin}, Nothing, Nothing, False, True)
+            NewLateBinding.LateCall(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
         End If
         ' For action 0, an origin of type 1 forces origin 0 and destination 1, so the encoder and
         ' both combo boxes agree.
-        If ToBooleanValue(AndObjects(ObjectsEqual(LateGetMember(InvokeDelegate(ControlHost, GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(0, Cls_Codificacion.Cls_Codificar_General.InfoAcc), False), ObjectsEqual(LateGetMember(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(1, Cls_Codificacion.Cls_Codificar_General.InfoOri), False))) Then
+        If Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectEqual(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(0, Cls_Codificacion.Cls_Codificar_General.InfoAcc), False), Operators.CompareObjectEqual(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(1, Cls_Codificacion.Cls_Codificar_General.InfoOri), False))) Then
             _encoder2.InfoOrigen = 0
-            LateSetMember(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoOrigen}, Nothing, Nothing, False, True)
-            LateCallMember(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoOrigen}, Nothing, Nothing, False, True)
+            NewLateBinding.LateCall(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
             _encoder2.InfoDestino = 1
-            LateSetMember(InvokeDelegate(ControlHost, GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoDestino}, Nothing, Nothing, False, True)
-            LateCallMember(InvokeDelegate(ControlHost, GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoDestino}, Nothing, Nothing, False, True)
+            NewLateBinding.LateCall(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
         End If
         ' For action 1, a destination of type 1 forces origin 1 and destination 0. The two blocks
         ' test different action values, so at most one of them runs.
-        If ToBooleanValue(AndObjects(ObjectsEqual(LateGetMember(InvokeDelegate(ControlHost, GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(1, Cls_Codificacion.Cls_Codificar_General.InfoAcc), False), ObjectsEqual(LateGetMember(InvokeDelegate(ControlHost, GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(1, Cls_Codificacion.Cls_Codificar_General.InfoDes), False))) Then
+        If Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectEqual(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(1, Cls_Codificacion.Cls_Codificar_General.InfoAcc), False), Operators.CompareObjectEqual(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(1, Cls_Codificacion.Cls_Codificar_General.InfoDes), False))) Then
             _encoder2.InfoOrigen = 1
-            LateSetMember(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoOrigen}, Nothing, Nothing, False, True)
-            LateCallMember(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoOrigen}, Nothing, Nothing, False, True)
+            NewLateBinding.LateCall(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
             _encoder2.InfoDestino = 0
-            LateSetMember(InvokeDelegate(ControlHost, GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoDestino}, Nothing, Nothing, False, True)
-            LateCallMember(InvokeDelegate(ControlHost, GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoDestino}, Nothing, Nothing, False, True)
+            NewLateBinding.LateCall(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
         End If
         ' The destination editor is prepared whether or not either rule above applied.
-        PrepareEditor(CType(InvokeDelegate(ControlHost, GetDestinoRichTextBox(Me), Nothing), System.Windows.Forms.RichTextBox))
+        PrepareEditor(CType(ControlHost.Invoke(GetDestinoRichTextBox(Me), Nothing), System.Windows.Forms.RichTextBox))
     End Sub
 
     ''' <summary>
@@ -63,17 +63,17 @@ Partial Public Class Frm_Codifica
     Private Sub PrepareEditor(editor As System.Windows.Forms.RichTextBox)
         ' Mode 0 skips the selection-length step and leaves both delete buttons as they are, so
         ' only the colour and the closing calls apply.
-        ApplyTextFormat(CType(InvokeDelegate(ControlHost, editor, Nothing), System.Windows.Forms.RichTextBox), 0)
-        LateSetMember(InvokeDelegate(ControlHost, GetOrigenRichTextBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39180), New Object() {""}, Nothing, Nothing, False, True)
+        ApplyTextFormat(CType(ControlHost.Invoke(editor, Nothing), System.Windows.Forms.RichTextBox), 0)
+        NewLateBinding.LateSetComplex(ControlHost.Invoke(GetOrigenRichTextBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39180), New Object() {""}, Nothing, Nothing, False, True)
         ClearSelection(CType(GetOrigenRichTextBox(Me), System.Windows.Forms.RichTextBox))
-        LateCallMember(InvokeDelegate(ControlHost, GetOrigenRichTextBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
+        NewLateBinding.LateCall(ControlHost.Invoke(GetOrigenRichTextBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
         ' Flips the action: 0 becomes 1, while 1 or any other value becomes 0. The result is
         ' written to the encoder and then to the combo box.
-        _encoder2.InfoAccion = ObjectToInteger(IfValue(ConditionalObjectsEqual(LateGetMember(InvokeDelegate(ControlHost, GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), 0, False), 1, 0))
-        LateSetMember(InvokeDelegate(ControlHost, GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoAccion}, Nothing, Nothing, False, True)
-        LateCallMember(InvokeDelegate(ControlHost, GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
-        LateSetMember(InvokeDelegate(ControlHost, GetDestinoRichTextBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39180), New Object() {""}, Nothing, Nothing, False, True)
-        LateCallMember(InvokeDelegate(ControlHost, GetDestinoRichTextBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
+        _encoder2.InfoAccion = Conversions.ToInteger(IIf(Operators.ConditionalCompareObjectEqual(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), 0, False), 1, 0))
+        NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoAccion}, Nothing, Nothing, False, True)
+        NewLateBinding.LateCall(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
+        NewLateBinding.LateSetComplex(ControlHost.Invoke(GetDestinoRichTextBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39180), New Object() {""}, Nothing, Nothing, False, True)
+        NewLateBinding.LateCall(ControlHost.Invoke(GetDestinoRichTextBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
         Fcn_Iniciar()
     End Sub
 
@@ -83,35 +83,35 @@ Partial Public Class Frm_Codifica
     ''' </summary>
     Private Sub ApplyTextFormat(editor As System.Windows.Forms.RichTextBox, mode As Integer)
         Dim tRText As Object
-        tRText = CopyObjectValue(InvokeDelegate(ControlHost, editor, Nothing))
+        tRText = ControlHost.Invoke(editor, Nothing)
         If mode = 1 Or mode = 2 Then
             ' This value is set to 0 before the length below is worked out, so the length always
             ' starts from position 0.
-            LateSetMemberSimple(tRText, Nothing, StringResources.StringLookup.GetString(40002), New Object() {0}, Nothing, Nothing)
+            NewLateBinding.LateSet(tRText, Nothing, StringResources.StringLookup.GetString(40002), New Object() {0}, Nothing, Nothing)
         End If
         If mode = 1 Then
             ' The chosen length comes from one of two members, depending on the origin combo box's
             ' value.
-            LateSetMemberSimple(tRText, Nothing, StringResources.StringLookup.GetString(40034), New Object() {IfValue(ConditionalObjectsEqual(LateGetMember(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(0, Cls_Codificacion.Cls_Codificar_General.InfoDes), False), CopyObjectValue(LateGetMember(LateGetMember(tRText, Nothing, StringResources.StringLookup.GetString(30062), New Object() {}, Nothing, Nothing, Nothing), Nothing, StringResources.StringLookup.GetString(41070), New Object() {}, Nothing, Nothing, Nothing)), CopyObjectValue(LateGetMember(LateGetMember(tRText, Nothing, StringResources.StringLookup.GetString(39180), New Object() {}, Nothing, Nothing, Nothing), Nothing, StringResources.StringLookup.GetString(41070), New Object() {}, Nothing, Nothing, Nothing)))}, Nothing, Nothing)
+            NewLateBinding.LateSet(tRText, Nothing, StringResources.StringLookup.GetString(40034), New Object() {IIf(Operators.ConditionalCompareObjectEqual(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(0, Cls_Codificacion.Cls_Codificar_General.InfoDes), False), NewLateBinding.LateGet(NewLateBinding.LateGet(tRText, Nothing, StringResources.StringLookup.GetString(30062), New Object() {}, Nothing, Nothing, Nothing), Nothing, StringResources.StringLookup.GetString(41070), New Object() {}, Nothing, Nothing, Nothing), NewLateBinding.LateGet(NewLateBinding.LateGet(tRText, Nothing, StringResources.StringLookup.GetString(39180), New Object() {}, Nothing, Nothing, Nothing), Nothing, StringResources.StringLookup.GetString(41070), New Object() {}, Nothing, Nothing, Nothing))}, Nothing, Nothing)
             ' The delete button is enabled only when the length just stored is greater than 0. For
             ' example, 5 enables it and 0 disables it.
-            LateSetMember(InvokeDelegate(ControlHost, GetOrigenDeleteSelectedButton(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {IfValue(ConditionalObjectGreater(LateGetMember(tRText, Nothing, StringResources.StringLookup.GetString(40034), New Object() {}, Nothing, Nothing, Nothing), 0, False), True, False)}, Nothing, Nothing, False, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetOrigenDeleteSelectedButton(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {IIf(Operators.ConditionalCompareObjectGreater(NewLateBinding.LateGet(tRText, Nothing, StringResources.StringLookup.GetString(40034), New Object() {}, Nothing, Nothing, Nothing), 0, False), True, False)}, Nothing, Nothing, False, True)
         ElseIf mode = 2 Then
             ' Same as mode 1, but the choice follows the destination combo box.
-            LateSetMemberSimple(tRText, Nothing, StringResources.StringLookup.GetString(40034), New Object() {IfValue(ConditionalObjectsEqual(LateGetMember(InvokeDelegate(ControlHost, GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(0, Cls_Codificacion.Cls_Codificar_General.InfoDes), False), CopyObjectValue(LateGetMember(LateGetMember(tRText, Nothing, StringResources.StringLookup.GetString(30062), New Object() {}, Nothing, Nothing, Nothing), Nothing, StringResources.StringLookup.GetString(41070), New Object() {}, Nothing, Nothing, Nothing)), CopyObjectValue(LateGetMember(LateGetMember(tRText, Nothing, StringResources.StringLookup.GetString(39180), New Object() {}, Nothing, Nothing, Nothing), Nothing, StringResources.StringLookup.GetString(41070), New Object() {}, Nothing, Nothing, Nothing)))}, Nothing, Nothing)
-            LateSetMember(InvokeDelegate(ControlHost, GetDestinoDeleteSelectedButton(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {IfValue(ConditionalObjectGreater(LateGetMember(tRText, Nothing, StringResources.StringLookup.GetString(40034), New Object() {}, Nothing, Nothing, Nothing), 0, False), True, False)}, Nothing, Nothing, False, True)
+            NewLateBinding.LateSet(tRText, Nothing, StringResources.StringLookup.GetString(40034), New Object() {IIf(Operators.ConditionalCompareObjectEqual(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(0, Cls_Codificacion.Cls_Codificar_General.InfoDes), False), NewLateBinding.LateGet(NewLateBinding.LateGet(tRText, Nothing, StringResources.StringLookup.GetString(30062), New Object() {}, Nothing, Nothing, Nothing), Nothing, StringResources.StringLookup.GetString(41070), New Object() {}, Nothing, Nothing, Nothing), NewLateBinding.LateGet(NewLateBinding.LateGet(tRText, Nothing, StringResources.StringLookup.GetString(39180), New Object() {}, Nothing, Nothing, Nothing), Nothing, StringResources.StringLookup.GetString(41070), New Object() {}, Nothing, Nothing, Nothing))}, Nothing, Nothing)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetDestinoDeleteSelectedButton(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {IIf(Operators.ConditionalCompareObjectGreater(NewLateBinding.LateGet(tRText, Nothing, StringResources.StringLookup.GetString(40034), New Object() {}, Nothing, Nothing, Nothing), 0, False), True, False)}, Nothing, Nothing, False, True)
         End If
         ' The colour is set in every mode, including 0.
-        LateSetMemberSimple(tRText, Nothing, StringResources.StringLookup.GetString(41086), New Object() {GetBlueColor()}, Nothing, Nothing)
-        LateCallMember(tRText, Nothing, StringResources.StringLookup.GetString(41118), New Object() {}, Nothing, Nothing, Nothing, True)
-        LateCallMember(tRText, Nothing, StringResources.StringLookup.GetString(41140), New Object() {}, Nothing, Nothing, Nothing, True)
+        NewLateBinding.LateSet(tRText, Nothing, StringResources.StringLookup.GetString(41086), New Object() {Color.Blue}, Nothing, Nothing)
+        NewLateBinding.LateCall(tRText, Nothing, StringResources.StringLookup.GetString(41118), New Object() {}, Nothing, Nothing, Nothing, True)
+        NewLateBinding.LateCall(tRText, Nothing, StringResources.StringLookup.GetString(41140), New Object() {}, Nothing, Nothing, Nothing, True)
     End Sub
 
     Private Sub ClearSelection(editor As System.Windows.Forms.RichTextBox)
         ' Both calls below act on the same object, which is fetched once.
-        Dim target As Object = CopyObjectValue(InvokeDelegate(ControlHost, editor, Nothing))
-        LateCallMember(target, Nothing, StringResources.StringLookup.GetString(41152), New Object() {}, Nothing, Nothing, Nothing, True)
-        LateCallMember(target, Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
+        Dim target As Object = ControlHost.Invoke(editor, Nothing)
+        NewLateBinding.LateCall(target, Nothing, StringResources.StringLookup.GetString(41152), New Object() {}, Nothing, Nothing, Nothing, True)
+        NewLateBinding.LateCall(target, Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
     End Sub
 
 End Class

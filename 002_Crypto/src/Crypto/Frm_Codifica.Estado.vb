@@ -133,7 +133,7 @@ Partial Public Class Frm_Codifica
 
         End If
 
-        CallByName(InvokeDelegate(ControlHost, GetCodEstadoButton(Me), Nothing), _
+        CallByName(ControlHost.Invoke(GetCodEstadoButton(Me), Nothing), _
                    StringResources.StringLookup.GetString(30062), _
                    CallType.Let, _
                    _estado_conv_)
@@ -201,21 +201,21 @@ Partial Public Class Frm_Codifica
         Try
 
             'DESDE ACÁ SE COMPRUEBA DESDE QUÉ FORMATO TOMARÁ LA INFORMACIÓN
-            If CallByName(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = InfoOri.Texto Then
+            If CallByName(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = InfoOri.Texto Then
                 ' The two checks are independent; if neither matches, OrigenBytes keeps its
                 ' previous value. Both use the default encoding but read different properties of
                 ' the rich text box.
-                _encoder2.OrigenBytes = CType(CallByName(GetDefaultEncoding(), _
+                _encoder2.OrigenBytes = CType(CallByName(System.Text.Encoding.Default, _
                                                          StringResources.StringLookup.GetString(40660), _
                                                          CallType.Method, _
-                                                         CallByName(InvokeDelegate(ControlHost, GetOrigenRichTextBox(Me), Nothing), StringResources.StringLookup.GetString(30062), CallType.Get)), Byte())
+                                                         CallByName(ControlHost.Invoke(GetOrigenRichTextBox(Me), Nothing), StringResources.StringLookup.GetString(30062), CallType.Get)), Byte())
             End If
 
-            If CallByName(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = InfoOri.Formato Then
-                _encoder2.OrigenBytes = CType(CallByName(GetDefaultEncoding(), _
+            If CallByName(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = InfoOri.Formato Then
+                _encoder2.OrigenBytes = CType(CallByName(System.Text.Encoding.Default, _
                                                          StringResources.StringLookup.GetString(40660), _
                                                          CallType.Method, _
-                                                         CallByName(InvokeDelegate(ControlHost, GetOrigenRichTextBox(Me), Nothing), StringResources.StringLookup.GetString(39180), CallType.Get)), Byte())
+                                                         CallByName(ControlHost.Invoke(GetOrigenRichTextBox(Me), Nothing), StringResources.StringLookup.GetString(39180), CallType.Get)), Byte())
             End If
 
             Return _formOptions
@@ -286,35 +286,35 @@ Partial Public Class Frm_Codifica
         ' No filter unless decoding.
         _filtro = ""
 
-        If CallByName(InvokeDelegate(ControlHost, GetInfoAccionComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = InfoAcc.Decodificar Then
+        If CallByName(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = InfoAcc.Decodificar Then
             _filtro = StringResources.StringLookup.GetString(41014)
         End If
 
-        SetDialogDefaultExtension(InvokeFormHelper(Me), "")
-        SetDialogFilter(InvokeFormHelper(Me), _filtro)
-        SetMultiselect(InvokeFormHelper(Me), True)
+        InvokeFormHelper(Me).DefaultExt = ""
+        InvokeFormHelper(Me).Filter = _filtro
+        InvokeFormHelper(Me).Multiselect = True
 
-        If ShowFileDialog(InvokeFormHelper(Me)) = DialogResult.OK Then
+        If InvokeFormHelper(Me).ShowDialog() = DialogResult.OK Then
 
             ' Opening and closing a reader makes an unreadable first file throw here, before any
             ' state is changed.
-            CloseReader(New IO.StreamReader(CStr(GetDialogFileName(InvokeFormHelper(Me)))))
+            Call New IO.StreamReader(InvokeFormHelper(Me).FileName).Close()
 
             ' Names are derived from the first selected file only.
-            _archivo = CStr(CType(GetDialogFileNames(InvokeFormHelper(Me)), Object())(0))
+            _archivo = InvokeFormHelper(Me).FileNames(0)
 
-            _encoder2.Archivos_Origen = CType(GetDialogFileNames(InvokeFormHelper(Me)), String())
+            _encoder2.Archivos_Origen = InvokeFormHelper(Me).FileNames
 
             ' UBound is the last index, so three files give 2 + 1 = 3.
             _n_archivos = UBound(_encoder2.Archivos_Origen) + 1
 
-            If CallByName(InvokeDelegate(ControlHost, GetInfoAccionComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = InfoAcc.Codificar Then
+            If CallByName(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = InfoAcc.Codificar Then
                 ' Replace removes every occurrence of the suffix, not just a trailing one.
                 _archivo = Replace(_archivo, StringResources.StringLookup.GetString(39168), "")
             End If
 
             ' InStr returns 0 when the suffix is absent, so it is added only once.
-            If CallByName(InvokeDelegate(ControlHost, GetInfoAccionComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = InfoAcc.Decodificar And InStr(_archivo, StringResources.StringLookup.GetString(39168)) < 1 Then
+            If CallByName(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = InfoAcc.Decodificar And InStr(_archivo, StringResources.StringLookup.GetString(39168)) < 1 Then
                 _archivo = _archivo & StringResources.StringLookup.GetString(39168)
             End If
 
@@ -324,36 +324,36 @@ Partial Public Class Frm_Codifica
             ' decoding "a.txt" gives source "a.txtS" and destination "a.txt".
             _destino = _archivo
 
-            If CallByName(InvokeDelegate(ControlHost, GetInfoAccionComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = InfoAcc.Codificar Then
+            If CallByName(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = InfoAcc.Codificar Then
                 _destino = _destino & StringResources.StringLookup.GetString(39168)
             End If
 
-            If CallByName(InvokeDelegate(ControlHost, GetInfoAccionComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = InfoAcc.Decodificar Then
+            If CallByName(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = InfoAcc.Decodificar Then
                 _destino = Replace(_archivo, StringResources.StringLookup.GetString(39168), "")
             End If
 
-            CallByName(InvokeDelegate(ControlHost, GetDestinoArchivoTextBox(Me), Nothing), StringResources.StringLookup.GetString(30062), CallType.Let, _destino)
+            CallByName(ControlHost.Invoke(GetDestinoArchivoTextBox(Me), Nothing), StringResources.StringLookup.GetString(30062), CallType.Let, _destino)
 
             ' Switches the source selector to 2 once a file has been chosen.
-            CallByName(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Let, 2)
+            CallByName(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Let, 2)
 
             ' With several files the destination box copies the archive box text instead of a
             ' derived name.
             If _n_archivos > 1 Then
 
-                CallByName(InvokeDelegate(ControlHost, GetArchivoTextBox(Me), Nothing), StringResources.StringLookup.GetString(30062), CallType.Let, StringResources.StringLookup.GetString(41048))
+                CallByName(ControlHost.Invoke(GetArchivoTextBox(Me), Nothing), StringResources.StringLookup.GetString(30062), CallType.Let, StringResources.StringLookup.GetString(41048))
 
                 If AppContext.AppConfig.ModeHolder.Idioma = 1 Then
-                    CallByName(InvokeDelegate(ControlHost, GetArchivoTextBox(Me), Nothing), StringResources.StringLookup.GetString(30062), CallType.Let, StringResources.StringLookup.GetString(41048))
+                    CallByName(ControlHost.Invoke(GetArchivoTextBox(Me), Nothing), StringResources.StringLookup.GetString(30062), CallType.Let, StringResources.StringLookup.GetString(41048))
                 End If
 
-                CallByName(InvokeDelegate(ControlHost, GetDestinoArchivoTextBox(Me), Nothing), StringResources.StringLookup.GetString(30062), CallType.Let, GetTextBoxText(GetArchivoTextBox(Me)))
+                CallByName(ControlHost.Invoke(GetDestinoArchivoTextBox(Me), Nothing), StringResources.StringLookup.GetString(30062), CallType.Let, GetArchivoTextBox(Me).Text)
 
             Else
 
-                CallByName(InvokeDelegate(ControlHost, GetArchivoTextBox(Me), Nothing), StringResources.StringLookup.GetString(30062), CallType.Let, _archivo)
+                CallByName(ControlHost.Invoke(GetArchivoTextBox(Me), Nothing), StringResources.StringLookup.GetString(30062), CallType.Let, _archivo)
 
-                CallByName(InvokeDelegate(ControlHost, GetDestinoArchivoTextBox(Me), Nothing), StringResources.StringLookup.GetString(30062), CallType.Let, _destino)
+                CallByName(ControlHost.Invoke(GetDestinoArchivoTextBox(Me), Nothing), StringResources.StringLookup.GetString(30062), CallType.Let, _destino)
 
             End If
 
@@ -361,9 +361,9 @@ Partial Public Class Frm_Codifica
 
         ' Dialog settings are restored even after a cancel, so later uses get no filter and single
         ' selection.
-        SetDialogDefaultExtension(InvokeFormHelper(Me), "")
-        SetDialogFilter(InvokeFormHelper(Me), "")
-        SetMultiselect(InvokeFormHelper(Me), False)
+        InvokeFormHelper(Me).DefaultExt = ""
+        InvokeFormHelper(Me).Filter = ""
+        InvokeFormHelper(Me).Multiselect = False
 
     End Sub
 

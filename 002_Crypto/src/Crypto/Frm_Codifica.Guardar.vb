@@ -53,7 +53,7 @@ Partial Public Class Frm_Codifica
             End If
             ' A close failure is reported here but not rethrown, so the saved message below is
             ' still shown.
-            Mdl_General.Fcn_Mensajes(MsjError, MsjError & StringResources.StringLookup.GetString(2614) & CStr(IntegerToText(GetExceptionHResult(ex))) & StringResources.StringLookup.GetString(308) & CStr(ExceptionToText(ex)), 0, Nothing, _encoder2.ErrorMensajesObj, Nothing)
+            Mdl_General.Fcn_Mensajes(MsjError, MsjError & StringResources.StringLookup.GetString(2614) & CStr(ex.HResult) & StringResources.StringLookup.GetString(308) & ex.ToString(), 0, Nothing, _encoder2.ErrorMensajesObj, Nothing)
         End Try
 
         ' mostramos el mensaje de salvado
@@ -127,7 +127,7 @@ Partial Public Class Frm_Codifica
         Carpeta = CStr(AppContext.AppConfig.CarpetaTrabajo)
 
         ' verifique si se trabaja con texto
-        If (tipo = 1 And CallByName(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = Cls_Codificacion.Cls_Codificar_General.InfoOri.Texto) Or (tipo = 2 And CallByName(InvokeDelegate(ControlHost, GetInfoDesComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = Cls_Codificacion.Cls_Codificar_General.InfoDes.Texto) Then
+        If (tipo = 1 And CallByName(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = Cls_Codificacion.Cls_Codificar_General.InfoOri.Texto) Or (tipo = 2 And CallByName(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = Cls_Codificacion.Cls_Codificar_General.InfoDes.Texto) Then
             EsTexto = True
             ' In text mode this fixed value replaces the working folder taken from the
             ' configuration.
@@ -157,7 +157,7 @@ Partial Public Class Frm_Codifica
                 ' tipo 2; in text mode the matching RichTextBox is read instead.
                 Opciones = Document.Io.DocumentFileHelper.ApplyOptionValues(AppContext.AppConfig.ModeHolder.Idioma, Contenido, _encoder2.OrigenBytes, Nothing)
             Else
-                Opciones = Document.Io.DocumentFileHelper.LoadRichTextDocument(AppContext.AppConfig.ModeHolder.Idioma, CType(InvokeDelegate(ControlHost, GetOrigenRichTextBox(Me), Nothing), RichTextBox), Contenido)
+                Opciones = Document.Io.DocumentFileHelper.LoadRichTextDocument(AppContext.AppConfig.ModeHolder.Idioma, CType(ControlHost.Invoke(GetOrigenRichTextBox(Me), Nothing), RichTextBox), Contenido)
             End If
         End If
 
@@ -166,7 +166,7 @@ Partial Public Class Frm_Codifica
             If Not EsTexto Then
                 Opciones = Document.Io.DocumentFileHelper.ApplyOptionValues(AppContext.AppConfig.ModeHolder.Idioma, Contenido, Nothing, _encoder2.Destino)
             Else
-                Opciones = Document.Io.DocumentFileHelper.LoadRichTextDocument(AppContext.AppConfig.ModeHolder.Idioma, CType(InvokeDelegate(ControlHost, GetDestinoRichTextBox(Me), Nothing), RichTextBox), Contenido)
+                Opciones = Document.Io.DocumentFileHelper.LoadRichTextDocument(AppContext.AppConfig.ModeHolder.Idioma, CType(ControlHost.Invoke(GetDestinoRichTextBox(Me), Nothing), RichTextBox), Contenido)
             End If
         End If
 
@@ -213,14 +213,14 @@ Partial Public Class Frm_Codifica
 
         ' seleccionamos el control
         If tipo = 1 Then
-            Rtx = CType(InvokeDelegate(ControlHost, GetOrigenRichTextBox(Me), Nothing), RichTextBox)
+            Rtx = CType(ControlHost.Invoke(GetOrigenRichTextBox(Me), Nothing), RichTextBox)
         End If
         If tipo = 2 Then
-            Rtx = CType(InvokeDelegate(ControlHost, GetDestinoRichTextBox(Me), Nothing), RichTextBox)
+            Rtx = CType(ControlHost.Invoke(GetDestinoRichTextBox(Me), Nothing), RichTextBox)
         End If
 
         ' salga si no corresponde
-        If Not TestEquality(InvokeFormHelper(Me), Rtx) Then
+        If InvokeFormHelper(Me) IsNot Rtx Then
             ' When the control does not match, the combos are left unchanged.
             Return False
         End If
@@ -233,11 +233,11 @@ Partial Public Class Frm_Codifica
 
         ' The encoder fields are set first and then copied into the combos, so both hold the same
         ' values.
-        CallByName(InvokeDelegate(ControlHost, GetInfoAccionComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Let, _encoder2.InfoAccion)
-        CallByName(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Let, _encoder2.InfoOrigen)
-        CallByName(InvokeDelegate(ControlHost, GetInfoDesComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Let, _encoder2.InfoDestino)
+        CallByName(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Let, _encoder2.InfoAccion)
+        CallByName(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Let, _encoder2.InfoOrigen)
+        CallByName(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Let, _encoder2.InfoDestino)
         ' Called on the origin combo only after all three values are set.
-        CallByName(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(29798), CallType.Method)
+        CallByName(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(29798), CallType.Method)
 
         Return True
 

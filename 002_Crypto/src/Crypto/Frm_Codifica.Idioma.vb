@@ -236,9 +236,9 @@ Partial Public Class Frm_Codifica
             If AppContext.AppConfig.ModeHolder.Modo = 1 Then
                 mensaje = StringResources.StringLookup.GetString(42858)
             End If
-            ' Built as base text, then a separator string, then the exception's HResult via
-            ' GetExceptionHResult, then string 308, then the exception text.
-            mensaje = mensaje & StringResources.StringLookup.GetString(42922) & CStr(GetExceptionHResult(ex__arg)) & StringResources.StringLookup.GetString(308) & ExceptionToText(ex__arg)
+            ' Built as base text, then a separator string, then the exception's HResult, then
+            ' string 308, then the exception text.
+            mensaje = mensaje & StringResources.StringLookup.GetString(42922) & CStr(ex__arg.HResult) & StringResources.StringLookup.GetString(308) & ex__arg.ToString()
             ' The message is stored even when there is no display to write it to, so it can be
             ' read later.
             _formOptions.ErrorMensaje = mensaje

@@ -24,7 +24,7 @@ Partial Public Class Frm_Codifica
 
         ' Only 1 selects the source pane; any other value selects the target pane. IIf evaluates
         ' both branches, so both pane lookups run every time.
-        rtpTexto = IIf(OrigenDestino = 1, InvokeDelegate(ControlHost, GetOrigenRichTextBox(Me), Nothing), InvokeDelegate(ControlHost, GetDestinoRichTextBox(Me), Nothing))
+        rtpTexto = IIf(OrigenDestino = 1, ControlHost.Invoke(GetOrigenRichTextBox(Me), Nothing), ControlHost.Invoke(GetDestinoRichTextBox(Me), Nothing))
         If InvokeFormHelper(Me).ShowDialog() <> DialogResult.OK Then
             Fcn_ImportadeFile = False
             Exit Function
@@ -46,21 +46,21 @@ Partial Public Class Frm_Codifica
         ' to Texto. If neither extension matches, the imported pane's type is left as it was.
         If OrigenDestino = 1 Then
             If NumPosA > 0 Then
-                LateSetMember(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoOri.Texto}, Nothing, Nothing, False, True)
+                NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoOri.Texto}, Nothing, Nothing, False, True)
             End If
             If NumPosB > 0 Then
-                LateSetMember(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoOri.Binario}, Nothing, Nothing, False, True)
+                NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoOri.Binario}, Nothing, Nothing, False, True)
             End If
-            LateSetMember(InvokeDelegate(ControlHost, GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoOri.Texto}, Nothing, Nothing, False, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoOri.Texto}, Nothing, Nothing, False, True)
         End If
         If OrigenDestino = 2 Then
             If NumPosA > 0 Then
-                LateSetMember(InvokeDelegate(ControlHost, GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoOri.Texto}, Nothing, Nothing, False, True)
+                NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoOri.Texto}, Nothing, Nothing, False, True)
             End If
             If NumPosB > 0 Then
-                LateSetMember(InvokeDelegate(ControlHost, GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoOri.Binario}, Nothing, Nothing, False, True)
+                NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoOri.Binario}, Nothing, Nothing, False, True)
             End If
-            LateSetMember(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoOri.Texto}, Nothing, Nothing, False, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoOri.Texto}, Nothing, Nothing, False, True)
         End If
 
         ' DoEvents lets the busy cursor appear before the load blocks the UI thread.
@@ -68,7 +68,7 @@ Partial Public Class Frm_Codifica
         Application.DoEvents()
         LoadImageList()
 
-        OpcFcn = Document.Io.DocumentFileHelper.LoadDocumentByExtension(AppContext.AppConfig.ModeHolder.Idioma, InvokeDelegate(ControlHost, rtpTexto, Nothing), FicheroNoDest)
+        OpcFcn = Document.Io.DocumentFileHelper.LoadDocumentByExtension(AppContext.AppConfig.ModeHolder.Idioma, ControlHost.Invoke(rtpTexto, Nothing), FicheroNoDest)
         ' This failure path reports, resets the session and restores the cursor. Combo boxes
         ' already set above are not reverted.
         If (OpcFcn.ErrorFcn = True) Then
@@ -84,14 +84,14 @@ Partial Public Class Frm_Codifica
             ' The pane text must be valid Base64 before any header is read. Otherwise Pasar stays
             ' False, the header step is skipped, and only the action is set: Codificar for the
             ' source pane, Decodificar for the target pane.
-            EncodeStringByteObj.Bytes = Convert.FromBase64String(CStr(LateGetMember(InvokeDelegate(ControlHost, rtpTexto, Nothing), Nothing, StringResources.StringLookup.GetString(30062), New Object() {}, Nothing, Nothing, Nothing)))
+            EncodeStringByteObj.Bytes = Convert.FromBase64String(CStr(NewLateBinding.LateGet(ControlHost.Invoke(rtpTexto, Nothing), Nothing, StringResources.StringLookup.GetString(30062), New Object() {}, Nothing, Nothing, Nothing)))
             Pasar = True
         Catch ex As Exception
             If OrigenDestino = 1 Then
-                LateSetMember(InvokeDelegate(ControlHost, GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoAcc.Codificar}, Nothing, Nothing, False, True)
+                NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoAcc.Codificar}, Nothing, Nothing, False, True)
             End If
             If OrigenDestino = 2 Then
-                LateSetMember(InvokeDelegate(ControlHost, GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoAcc.Decodificar}, Nothing, Nothing, False, True)
+                NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoAcc.Decodificar}, Nothing, Nothing, False, True)
             End If
         End Try
 
@@ -113,15 +113,15 @@ Partial Public Class Frm_Codifica
             ' A valid header forces Decodificar for either pane. It also sets the same flag on the
             ' password box that the buttons below receive.
             If txtEncodeObj.CabeceraValida = True Then
-                LateSetMember(InvokeDelegate(ControlHost, GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoAcc.Decodificar}, Nothing, Nothing, False, True)
-                LateSetMember(InvokeDelegate(ControlHost, GetContrasenaTextBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
+                NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {Cls_Codificacion.Cls_Codificar_General.InfoAcc.Decodificar}, Nothing, Nothing, False, True)
+                NewLateBinding.LateSetComplex(ControlHost.Invoke(GetContrasenaTextBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
                 ' The header's InfoOrigen overrides the other pane's type, which was set to Texto
                 ' earlier.
                 If OrigenDestino = 1 Then
-                    LateSetMember(InvokeDelegate(ControlHost, GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {txtEncodeObj.InfoOrigen}, Nothing, Nothing, False, True)
+                    NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {txtEncodeObj.InfoOrigen}, Nothing, Nothing, False, True)
                 End If
                 If OrigenDestino = 2 Then
-                    LateSetMember(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {txtEncodeObj.InfoOrigen}, Nothing, Nothing, False, True)
+                    NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {txtEncodeObj.InfoOrigen}, Nothing, Nothing, False, True)
                 End If
             End If
         End If
@@ -140,14 +140,14 @@ Partial Public Class Frm_Codifica
             ' switches to tab 1 and also flags the decode button.
             If OrigenDestino = 1 Then
                 SelectTab(2)
-                LateSetMember(InvokeDelegate(ControlHost, GetDestinoCopyButton(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
-                LateSetMember(InvokeDelegate(ControlHost, GetDestinoToFileButton(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
+                NewLateBinding.LateSetComplex(ControlHost.Invoke(GetDestinoCopyButton(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
+                NewLateBinding.LateSetComplex(ControlHost.Invoke(GetDestinoToFileButton(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
             End If
             If OrigenDestino = 2 Then
                 SelectTab(1)
-                LateSetMember(InvokeDelegate(ControlHost, GetDestinoDecodeButton(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
-                LateSetMember(InvokeDelegate(ControlHost, GetDestinoCopyButton(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
-                LateSetMember(InvokeDelegate(ControlHost, GetDestinoToFileButton(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
+                NewLateBinding.LateSetComplex(ControlHost.Invoke(GetDestinoDecodeButton(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
+                NewLateBinding.LateSetComplex(ControlHost.Invoke(GetDestinoCopyButton(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
+                NewLateBinding.LateSetComplex(ControlHost.Invoke(GetDestinoToFileButton(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
             End If
         End If
 
@@ -168,7 +168,7 @@ Partial Public Class Frm_Codifica
         ' The priority changes only when LockMode is 0. With any other LockMode the new selection
         ' is not stored.
         If AppContext.AppConfig.PathSettings.LockMode = 0 Then
-            AppContext.AppConfig.ModeHolder.Prioridad = CInt(LateGetMember(InvokeDelegate(ControlHost, GetOpcGenPrioridadComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing))
+            AppContext.AppConfig.ModeHolder.Prioridad = CInt(NewLateBinding.LateGet(ControlHost.Invoke(GetOpcGenPrioridadComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing))
             IsIntegerInRange(AppContext.AppConfig.ModeHolder.Idioma, 0, AppContext.AppConfig.ModeHolder.Prioridad)
         End If
     End Sub
@@ -176,35 +176,35 @@ Partial Public Class Frm_Codifica
     Private Sub InfoAccion_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
         ' Action 0 sets the flag on the four option combos to True, and action 1 sets it to False.
         ' Any other value leaves them unchanged.
-        Me._encoder2.InfoAccion = CInt(LateGetMember(InvokeDelegate(ControlHost, GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing))
+        Me._encoder2.InfoAccion = CInt(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing))
         If Me._encoder2.InfoAccion = 0 Then
-            LateSetMember(InvokeDelegate(ControlHost, GetInfoCodComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
-            LateSetMember(InvokeDelegate(ControlHost, GetInfoEncComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
-            LateSetMember(InvokeDelegate(ControlHost, GetInfoModComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
-            LateSetMember(InvokeDelegate(ControlHost, GetInfoOfuComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoCodComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoEncComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoModComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOfuComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
         End If
         If Me._encoder2.InfoAccion = 1 Then
-            LateSetMember(InvokeDelegate(ControlHost, GetInfoCodComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {False}, Nothing, Nothing, False, True)
-            LateSetMember(InvokeDelegate(ControlHost, GetInfoEncComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {False}, Nothing, Nothing, False, True)
-            LateSetMember(InvokeDelegate(ControlHost, GetInfoModComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {False}, Nothing, Nothing, False, True)
-            LateSetMember(InvokeDelegate(ControlHost, GetInfoOfuComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {False}, Nothing, Nothing, False, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoCodComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {False}, Nothing, Nothing, False, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoEncComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {False}, Nothing, Nothing, False, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoModComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {False}, Nothing, Nothing, False, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOfuComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {False}, Nothing, Nothing, False, True)
         End If
     End Sub
 
     Private Sub OpcDetAdmin_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
         ' Both the key handler and the click handler pass the same label, text box, button and
         ' picture box, so both admin paths act on one set of controls.
-        Mdl_General.Fcn_AdminTecla(InvokeDelegate(ControlHost, GetOpcDetAdminLabel(Me), Nothing), InvokeDelegate(ControlHost, GetOpcDetAdminTextBox(Me), Nothing), InvokeDelegate(ControlHost, GetOpcDetAdminButton(Me), Nothing), InvokeDelegate(ControlHost, GetOpcOpcDetAdminPictureBox(Me), Nothing), e)
+        Mdl_General.Fcn_AdminTecla(ControlHost.Invoke(GetOpcDetAdminLabel(Me), Nothing), ControlHost.Invoke(GetOpcDetAdminTextBox(Me), Nothing), ControlHost.Invoke(GetOpcDetAdminButton(Me), Nothing), ControlHost.Invoke(GetOpcOpcDetAdminPictureBox(Me), Nothing), e)
     End Sub
 
     Private Sub OpcDetAdmin_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Mdl_General.Fcn_Admin(InvokeDelegate(ControlHost, GetOpcDetAdminLabel(Me), Nothing), InvokeDelegate(ControlHost, GetOpcDetAdminTextBox(Me), Nothing), InvokeDelegate(ControlHost, GetOpcDetAdminButton(Me), Nothing), InvokeDelegate(ControlHost, GetOpcOpcDetAdminPictureBox(Me), Nothing))
+        Mdl_General.Fcn_Admin(ControlHost.Invoke(GetOpcDetAdminLabel(Me), Nothing), ControlHost.Invoke(GetOpcDetAdminTextBox(Me), Nothing), ControlHost.Invoke(GetOpcDetAdminButton(Me), Nothing), ControlHost.Invoke(GetOpcOpcDetAdminPictureBox(Me), Nothing))
     End Sub
 
     Private Sub InfoEnc_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
         ' The password box flag is False only when the encoding combo's value equals 0. Any other
         ' value sets it to True.
-        LateSetMember(InvokeDelegate(ControlHost, GetContrasenaTextBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {IIf(LateGetMember(InvokeDelegate(ControlHost, GetInfoEncComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing) = 0, False, True)}, Nothing, Nothing, False, True)
+        NewLateBinding.LateSetComplex(ControlHost.Invoke(GetContrasenaTextBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {IIf(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoEncComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing) = 0, False, True)}, Nothing, Nothing, False, True)
     End Sub
 
 End Class

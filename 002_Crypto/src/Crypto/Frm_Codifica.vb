@@ -121,9 +121,9 @@ Partial Public Class Frm_Codifica
 
             _encoder2.Obj_Clean = False
 
-            _encoder2.Texto_DestinoObj = CType(InvokeDelegate(ControlHost, GetDestinoRichTextBox(Me), Nothing), RichTextBox)
-            _encoder2.MensajesObj = CType(InvokeDelegate(ControlHost, GetDestinoProcesoRichTextBox(Me), Nothing), RichTextBox)
-            _encoder2.ErrorMensajesObj = CType(InvokeDelegate(ControlHost, GetDestinoErrorMsgRichTextBox(Me), Nothing), RichTextBox)
+            _encoder2.Texto_DestinoObj = CType(ControlHost.Invoke(GetDestinoRichTextBox(Me), Nothing), RichTextBox)
+            _encoder2.MensajesObj = CType(ControlHost.Invoke(GetDestinoProcesoRichTextBox(Me), Nothing), RichTextBox)
+            _encoder2.ErrorMensajesObj = CType(ControlHost.Invoke(GetDestinoErrorMsgRichTextBox(Me), Nothing), RichTextBox)
             ' The options share the encoder's error box, so both write errors to the same control.
             _formOptions.ErrorMensajesObj = _encoder2.ErrorMensajesObj
 
@@ -236,7 +236,7 @@ Partial Public Class Frm_Codifica
         If AppConfig.ModoAsincrono Then
             ' File origin goes through EncodeFromFile to pick up the path first. Every other
             ' origin encodes directly.
-            If Not (CallByName(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), StringLookup.GetString(39022), CallType.Get) = InfoOri.Archivo) Then
+            If Not (CallByName(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), StringLookup.GetString(39022), CallType.Get) = InfoOri.Archivo) Then
                 AppConfig.PathSettings.HiloCodificacion = New Thread(AddressOf Fcn_Codificar)
             Else
                 AppConfig.PathSettings.HiloCodificacion = New Thread(AddressOf EncodeFromFile)
@@ -256,7 +256,7 @@ Partial Public Class Frm_Codifica
         Else
             ' Without async mode the work runs on the calling thread and returns only when
             ' encoding is done.
-            If Not (CallByName(InvokeDelegate(ControlHost, GetInfoOriComboBox(Me), Nothing), StringLookup.GetString(39022), CallType.Get) = InfoOri.Archivo) Then
+            If Not (CallByName(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), StringLookup.GetString(39022), CallType.Get) = InfoOri.Archivo) Then
                 Fcn_Codificar()
             Else
                 EncodeFromFile()
@@ -268,7 +268,7 @@ Partial Public Class Frm_Codifica
     Private Sub EncodeFromFile()
         ' Archivo_Origen is refreshed only on the file path. Text origins leave any earlier value
         ' in place.
-        _encoder2.Archivo_Origen = CStr(CallByName(InvokeDelegate(ControlHost, GetArchivoTextBox(Me), Nothing), StringLookup.GetString(30062), CallType.Get))
+        _encoder2.Archivo_Origen = CStr(CallByName(ControlHost.Invoke(GetArchivoTextBox(Me), Nothing), StringLookup.GetString(30062), CallType.Get))
 
         '=== Iniciar el Motor ================================================================================
         Fcn_Codificar()
