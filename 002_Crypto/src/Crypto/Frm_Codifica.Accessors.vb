@@ -237,13 +237,13 @@ Friend Module Frm_CodificaControles
     Friend Function GetDestinoToFileButton(ByVal Formulario As Frm_Codifica) As Button
         Return Formulario.Opc_CodDestinotoFileButton
     End Function
-    Friend Function GetFormContentA(ByVal Formulario As Frm_Codifica) As ImageList
+    Friend Function GetImageListGifProcesando(ByVal Formulario As Frm_Codifica) As ImageList
         Return Formulario.ImageList_GifProcesando
     End Function
-    Friend Function GetFormContentB(ByVal Formulario As Frm_Codifica) As ImageList
+    Friend Function GetImageListGifProcesandoEng(ByVal Formulario As Frm_Codifica) As ImageList
         Return Formulario.ImageList_GifProcesando_Eng
     End Function
-    Friend Function GetFormSetup(ByVal Formulario As Frm_Codifica) As ToolTip
+    Friend Function GetGenToolTip(ByVal Formulario As Frm_Codifica) As ToolTip
         Return Formulario.Gen_ToolTip
     End Function
     Friend Function GetInfoAccionComboBox(ByVal Formulario As Frm_Codifica) As ComboBox
@@ -259,9 +259,6 @@ Friend Module Frm_CodificaControles
         Return Formulario.Opc_CodInfoCodLabel
     End Function
     Friend Function GetInfoComComboBox(ByVal Formulario As Frm_Codifica) As ComboBox
-        Return Formulario.Opc_CodInfoComComboBox
-    End Function
-    Friend Function GetInfoModComboBox(ByVal Formulario As Frm_Codifica) As ComboBox
         Return Formulario.Opc_CodInfoComComboBox
     End Function
     Friend Function GetInfoComLabel(ByVal Formulario As Frm_Codifica) As Label
@@ -372,7 +369,7 @@ Friend Module Frm_CodificaControles
     Friend Function GetPictureBoxGifProcesando(ByVal Formulario As Frm_Codifica) As PictureBox
         Return Formulario.PictureBox_GifProcesando
     End Function
-    Friend Function InvokeFormHelper(ByVal Formulario As Frm_Codifica) As OpenFileDialog
+    Friend Function GetFileSelector(ByVal Formulario As Frm_Codifica) As OpenFileDialog
         Return Formulario.FileSelector
     End Function
 

@@ -18,7 +18,7 @@ Partial Public Class Frm_Codifica
         ' The wait stays on this thread; the report, status and cursor are the form's, so the rest
         ' runs on the form's thread.
         If Me.InvokeRequired Then
-            If Modo = 1 AndAlso AppContext.AppConfig.ModoEspera Then IsTrueValue(AppContext.AppConfig.PathSettings.Proceso)
+            If Modo = 1 AndAlso AppContext.AppConfig.ModoEspera Then WaitForEncodingThread(AppContext.AppConfig.PathSettings.Proceso)
             Try
                 Me.Invoke(New Action(Of Integer)(AddressOf Fcn_Detener_Ini), Modo)
             Catch exObj As System.ObjectDisposedException
@@ -46,7 +46,7 @@ Partial Public Class Frm_Codifica
                               _formOptions)
 
                 If AppContext.AppConfig.ModoEspera Then
-                    IsTrueValue(AppContext.AppConfig.PathSettings.Proceso)
+                    WaitForEncodingThread(AppContext.AppConfig.PathSettings.Proceso)
                 End If
 
                 ' Order matters: reset the session, clear EnEjecucion, then refresh the status,
@@ -145,19 +145,19 @@ Partial Public Class Frm_Codifica
         Dim _icono As ImageList
 
         ' The image list depends on the language, using the same Idioma 1 rule as the messages.
-        _icono = CType(GetFormContentA(Me), ImageList)
+        _icono = GetImageListGifProcesando(Me)
 
         If AppContext.AppConfig.ModeHolder.Idioma = 1 Then
 
-            _icono = CType(GetFormContentB(Me), ImageList)
+            _icono = GetImageListGifProcesandoEng(Me)
 
         End If
 
-        Call ForwardTenArguments(AppContext.AppConfig.ModeHolder.Idioma, _
+        Call StartProcessAnimation(AppContext.AppConfig.ModeHolder.Idioma, _
                          1, _
                          2, _
                          1, _
-                         New CompareHelpers.ComparisonUtilities.CallSiteCache(AddressOf Fcn_ThRControl), _
+                         New ControlFinder(AddressOf Fcn_ThRControl), _
                          Nothing, _
                          GetPictureBoxGifProcesando(Me), _
                          _icono, _
@@ -172,7 +172,7 @@ Partial Public Class Frm_Codifica
 
             ' A failure here is reported rather than rethrown, so Fcn_Detener_Ini still clears
             ' EnEjecucion afterwards.
-            Call ForwardSingleIntCall(1)
+            Call StopProcessAnimation(1)
 
         Catch ex As Exception
 
@@ -290,20 +290,20 @@ Partial Public Class Frm_Codifica
             _filtro = StringResources.StringLookup.GetString(41014)
         End If
 
-        InvokeFormHelper(Me).DefaultExt = ""
-        InvokeFormHelper(Me).Filter = _filtro
-        InvokeFormHelper(Me).Multiselect = True
+        GetFileSelector(Me).DefaultExt = ""
+        GetFileSelector(Me).Filter = _filtro
+        GetFileSelector(Me).Multiselect = True
 
-        If InvokeFormHelper(Me).ShowDialog() = DialogResult.OK Then
+        If GetFileSelector(Me).ShowDialog() = DialogResult.OK Then
 
             ' Opening and closing a reader makes an unreadable first file throw here, before any
             ' state is changed.
-            Call New IO.StreamReader(InvokeFormHelper(Me).FileName).Close()
+            Call New IO.StreamReader(GetFileSelector(Me).FileName).Close()
 
             ' Names are derived from the first selected file only.
-            _archivo = InvokeFormHelper(Me).FileNames(0)
+            _archivo = GetFileSelector(Me).FileNames(0)
 
-            _encoder2.Archivos_Origen = InvokeFormHelper(Me).FileNames
+            _encoder2.Archivos_Origen = GetFileSelector(Me).FileNames
 
             ' UBound is the last index, so three files give 2 + 1 = 3.
             _n_archivos = UBound(_encoder2.Archivos_Origen) + 1
@@ -361,9 +361,9 @@ Partial Public Class Frm_Codifica
 
         ' Dialog settings are restored even after a cancel, so later uses get no filter and single
         ' selection.
-        InvokeFormHelper(Me).DefaultExt = ""
-        InvokeFormHelper(Me).Filter = ""
-        InvokeFormHelper(Me).Multiselect = False
+        GetFileSelector(Me).DefaultExt = ""
+        GetFileSelector(Me).Filter = ""
+        GetFileSelector(Me).Multiselect = False
 
     End Sub
 

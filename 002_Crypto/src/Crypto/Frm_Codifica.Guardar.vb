@@ -220,7 +220,7 @@ Partial Public Class Frm_Codifica
         End If
 
         ' salga si no corresponde
-        If InvokeFormHelper(Me) IsNot Rtx Then
+        If GetFileSelector(Me) IsNot Rtx Then
             ' When the control does not match, the combos are left unchanged.
             Return False
         End If

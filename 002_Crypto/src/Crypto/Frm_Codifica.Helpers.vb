@@ -32,17 +32,17 @@ Partial Public Class Frm_Codifica
 
 #Region "Hilos y controles"
     ' Espera a que acabe el hilo de codificación en curso
-    Private Function IsTrueValue(Proceso As Boolean) As Boolean
+    Private Function WaitForEncodingThread(Proceso As Boolean) As Boolean
         Dim Hilo As Threading.Thread = AppContext.AppConfig.PathSettings.HiloCodificacion
         If Hilo IsNot Nothing AndAlso Hilo.IsAlive AndAlso Hilo IsNot Threading.Thread.CurrentThread Then Hilo.Join()
         Return Proceso
     End Function
 
     ' Aplica la prioridad (0-6) al proceso y al hilo actual
-    Private Function IsIntegerInRange(Idioma As Integer, Modo As Integer, Prioridad As Integer) As Boolean
+    Private Function ApplyPriority(Idioma As Integer, Modo As Integer, Prioridad As Integer) As Boolean
         If Prioridad < 0 Or Prioridad > 6 Then Return False
         Dim Prio As Integer, Hilo As Threading.ThreadPriority, Proceso As ProcessPriorityClass, Info As String = ""
-        CompareHelpers.ComparisonUtilities.ReadPriorities(Idioma, Modo, Prio, Hilo, Proceso, Info)
+        PriorityHelpers.PriorityUtilities.ReadPriorities(Idioma, Modo, Prio, Hilo, Proceso, Info)
         Try
             Process.GetCurrentProcess().PriorityClass = Proceso
             Threading.Thread.CurrentThread.Priority = Hilo
@@ -59,7 +59,7 @@ Partial Public Class Frm_Codifica
     Private Pic_GifProcesando As PictureBox
 
     ' Inicia la animación: las imágenes de la lista pasan por el PictureBox
-    Private Sub ForwardTenArguments(Idioma As Integer, Indice As Integer, Pasos As Integer, Inicio As Integer, Buscador As CompareHelpers.ComparisonUtilities.CallSiteCache, Valor As Object, Imagen As PictureBox, Lista As ImageList, Anterior As Integer, Espera As Integer)
+    Private Sub StartProcessAnimation(Idioma As Integer, Indice As Integer, Pasos As Integer, Inicio As Integer, Buscador As ControlFinder, Valor As Object, Imagen As PictureBox, Lista As ImageList, Anterior As Integer, Espera As Integer)
         If Indice <> ThReadProcesosIndice.GifAnimado_Procesando Then Exit Sub
         Pic_GifProcesando = CType(Buscador.Invoke(Imagen, Valor), PictureBox)
         Img_GifProcesando = Lista
@@ -79,10 +79,10 @@ Partial Public Class Frm_Codifica
     End Sub
 
     ' Detiene el proceso indicado (1: la animación) y oculta su imagen
-    Private Sub ForwardSingleIntCall(Indice As Integer)
+    Private Sub StopProcessAnimation(Indice As Integer)
         If Indice <> ThReadProcesosIndice.GifAnimado_Procesando Then Exit Sub
         If Me.InvokeRequired Then
-            Me.Invoke(New Action(Of Integer)(AddressOf ForwardSingleIntCall), Indice)
+            Me.Invoke(New Action(Of Integer)(AddressOf StopProcessAnimation), Indice)
             Exit Sub
         End If
         Tmr_GifProcesando.Stop()
@@ -109,7 +109,7 @@ Partial Public Class Frm_Codifica
     End Sub
 
     ' Carpeta de los archivos del programa (opciones, licencia), creada si falta
-    Private Sub GetReferencedDefault()
+    Private Sub CreateProgramFolder()
         Dim Mensaje As String = ""
         Document.Io.DocumentFileHelper.TryWriteFile(AppContext.AppConfig.ModeHolder.Idioma, 1, 0, Mensaje, AppContext.AppConfig.PathSettings.RutaBase, Nothing, Nothing, _encoder2.ErrorMensajesObj)
     End Sub
@@ -120,7 +120,7 @@ Partial Public Class Frm_Codifica
     End Sub
 
     ' Estado de la licencia (prueba o registrada) en la línea de estado
-    Private Sub GetStartupState()
+    Private Sub ShowLicenseState()
         AppState.LicenseModule.ShowLicenseMessage(AppContext.AppConfig.ModeHolder.Idioma, GetOpcCodOrigenStatusLabel(Me), Nothing)
     End Sub
 

@@ -18,24 +18,24 @@ Partial Public Class Frm_Codifica
         Cls_Codificacion.Cls_Codificar_General.Fcn_EncodeStringByteIni(EncodeStringByteObj)
 
         Dim StrFiltro As String = StringResources.StringLookup.GetString(41666)
-        InvokeFormHelper(Me).DefaultExt = ""
-        InvokeFormHelper(Me).Filter = StrFiltro
-        InvokeFormHelper(Me).InitialDirectory = AppContext.AppConfig.PathSettings.InitialFolder
+        GetFileSelector(Me).DefaultExt = ""
+        GetFileSelector(Me).Filter = StrFiltro
+        GetFileSelector(Me).InitialDirectory = AppContext.AppConfig.PathSettings.InitialFolder
 
         ' Only 1 selects the source pane; any other value selects the target pane. IIf evaluates
         ' both branches, so both pane lookups run every time.
         rtpTexto = IIf(OrigenDestino = 1, ControlHost.Invoke(GetOrigenRichTextBox(Me), Nothing), ControlHost.Invoke(GetDestinoRichTextBox(Me), Nothing))
-        If InvokeFormHelper(Me).ShowDialog() <> DialogResult.OK Then
+        If GetFileSelector(Me).ShowDialog() <> DialogResult.OK Then
             Fcn_ImportadeFile = False
             Exit Function
         End If
 
         ' Opening and closing a reader makes a missing or unreadable file throw here, before any
         ' combo box or pane is changed.
-        Dim SreFich As StreamReader = New StreamReader(CStr(InvokeFormHelper(Me).FileName))
+        Dim SreFich As StreamReader = New StreamReader(CStr(GetFileSelector(Me).FileName))
         SreFich.Close()
-        Dim FicheroNoDest As String = InvokeFormHelper(Me).FileName
-        Dim NumExt As String = Document.Io.DocumentFileHelper.GetPathSegment(InvokeFormHelper(Me).FileName, 2, 0)
+        Dim FicheroNoDest As String = GetFileSelector(Me).FileName
+        Dim NumExt As String = Document.Io.DocumentFileHelper.GetPathSegment(GetFileSelector(Me).FileName, 2, 0)
 
         ' Both positions test the lowercased extension. If both match, the B branch below runs
         ' last and its setting wins.
@@ -169,7 +169,7 @@ Partial Public Class Frm_Codifica
         ' is not stored.
         If AppContext.AppConfig.PathSettings.LockMode = 0 Then
             AppContext.AppConfig.ModeHolder.Prioridad = CInt(NewLateBinding.LateGet(ControlHost.Invoke(GetOpcGenPrioridadComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing))
-            IsIntegerInRange(AppContext.AppConfig.ModeHolder.Idioma, 0, AppContext.AppConfig.ModeHolder.Prioridad)
+            ApplyPriority(AppContext.AppConfig.ModeHolder.Idioma, 0, AppContext.AppConfig.ModeHolder.Prioridad)
         End If
     End Sub
 
@@ -180,13 +180,13 @@ Partial Public Class Frm_Codifica
         If Me._encoder2.InfoAccion = 0 Then
             NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoCodComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
             NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoEncComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
-            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoModComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoComComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
             NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOfuComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
         End If
         If Me._encoder2.InfoAccion = 1 Then
             NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoCodComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {False}, Nothing, Nothing, False, True)
             NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoEncComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {False}, Nothing, Nothing, False, True)
-            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoModComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {False}, Nothing, Nothing, False, True)
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoComComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {False}, Nothing, Nothing, False, True)
             NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOfuComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {False}, Nothing, Nothing, False, True)
         End If
     End Sub

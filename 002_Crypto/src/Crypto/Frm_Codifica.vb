@@ -3,7 +3,7 @@ Imports Cls_Codificacion.Cls_Codificar_General
 Imports AppContext
 Imports AppState
 Imports StringResources
-Imports CompareHelpers
+Imports PriorityHelpers
 Imports Document.Io
 Imports Licensing
 
@@ -65,14 +65,14 @@ Partial Public Class Frm_Codifica
             Me.Frm_AcercaDe.ControlBox = False
 
             '=== Prioridad de Procesamiento ====================================================
-            ComparisonUtilities.ReadPriorities(AppConfig.ModeHolder.Idioma, 0, _Prioridad, _Priority, _PriorityProcess, _InfoX)
+            PriorityUtilities.ReadPriorities(AppConfig.ModeHolder.Idioma, 0, _Prioridad, _Priority, _PriorityProcess, _InfoX)
 
             AppConfig.PathSettings.PrioridadInicial = _Prioridad
             AppConfig.ModeHolder.Prioridad = _Prioridad
             AppConfig.PathSettings.Contador = 0
             AppConfig.PathSettings.Actualizando = 0
 
-            IsIntegerInRange(AppConfig.ModeHolder.Idioma, 0, AppConfig.ModeHolder.Prioridad)
+            ApplyPriority(AppConfig.ModeHolder.Idioma, 0, AppConfig.ModeHolder.Prioridad)
 
             ' Actualizando is 1 only while the combo index is assigned from code, and it goes back
             ' to 0 right after.
@@ -83,16 +83,16 @@ Partial Public Class Frm_Codifica
             InitializeOptions()
 
             '== Tooltip ============================================================================
-            GetFormSetup(Me).ToolTipTitle = ""
-            GetFormSetup(Me).UseFading = True
-            GetFormSetup(Me).UseAnimation = True
-            GetFormSetup(Me).IsBalloon = True
-            GetFormSetup(Me).ShowAlways = True
+            GetGenToolTip(Me).ToolTipTitle = ""
+            GetGenToolTip(Me).UseFading = True
+            GetGenToolTip(Me).UseAnimation = True
+            GetGenToolTip(Me).IsBalloon = True
+            GetGenToolTip(Me).ShowAlways = True
             ' Values are in milliseconds. Tips stay 5 s, appear after 1 s, and reshow after 0.5 s.
-            GetFormSetup(Me).AutoPopDelay = 5000
-            GetFormSetup(Me).InitialDelay = 1000
-            GetFormSetup(Me).ReshowDelay = 500
-            GetFormSetup(Me).IsBalloon = True
+            GetGenToolTip(Me).AutoPopDelay = 5000
+            GetGenToolTip(Me).InitialDelay = 1000
+            GetGenToolTip(Me).ReshowDelay = 500
+            GetGenToolTip(Me).IsBalloon = True
 
             '=== Inicializar Variables =========================================================
             _encoder2 = New Encode
@@ -153,11 +153,11 @@ Partial Public Class Frm_Codifica
             GetContrasenaTextBox(Me).Enabled = CBool(IIf(GetInfoEncComboBox(Me).SelectedIndex = 0, False, True))
 
             ApplyModeLayout()
-            GetReferencedDefault()
+            CreateProgramFolder()
             RunPrimaryStartup()
 
             LicenseRegistry.ReadLicenseFile(Nothing, _encoder2.MensajesObj, Nothing)
-            GetStartupState()
+            ShowLicenseState()
 
             ' Index 2 is the third origin entry. Only non-zero license types lose it, and RemoveAt
             ' throws into the catch below if the list holds fewer than three items.
@@ -228,7 +228,7 @@ Partial Public Class Frm_Codifica
         Dim _InfoX As String
 
         ' Priorities are read again at each start, so changes made since load apply to this run.
-        ComparisonUtilities.ReadPriorities(AppConfig.ModeHolder.Idioma, 0, _Prioridad, _Priority, _PriorityProcess, _InfoX)
+        PriorityUtilities.ReadPriorities(AppConfig.ModeHolder.Idioma, 0, _Prioridad, _Priority, _PriorityProcess, _InfoX)
         AppConfig.PathSettings.PrioridadActual = _Prioridad
 
         LoadImageList()

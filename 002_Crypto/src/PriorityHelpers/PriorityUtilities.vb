@@ -1,11 +1,8 @@
 Imports System.Threading
 
-Namespace CompareHelpers
+Namespace PriorityHelpers
 
-Public Module ComparisonUtilities
-
-    ' Misma forma que la devolución de controles del formulario (Fcn_ThRControl)
-    Public Delegate Function CallSiteCache(ByVal ThRControl As Object, ByVal ThRControlValor As Object) As Object
+Public Module PriorityUtilities
 
     ''' <summary>
     ''' Lee la prioridad elegida (índice del combo 0-6; fuera de rango, 5) y da su prioridad de
