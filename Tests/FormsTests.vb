@@ -88,7 +88,7 @@ Public Class FormsTests
     Public Sub Archivo_TextoGuardado_SeLeeConLaCargaDelPrograma()
         Dim Ruta = Path.Combine(Path.GetTempPath(), "frm_" & Guid.NewGuid().ToString("N") & ".txt")
         Try
-            Assert.False(DFH.ApplyOptionValues(0, Ruta, Nothing, "Texto guardado").ErrorFcn)
+            Assert.False(DFH.WriteFileContent(0, Ruta, Nothing, "Texto guardado").ErrorFcn)
             Using Caja As New RichTextBox
                 Assert.False(DFH.LoadDocumentByExtension(0, Caja, Ruta).ErrorFcn)
                 Assert.Equal("Texto guardado", Caja.Text)
@@ -102,7 +102,7 @@ Public Class FormsTests
     Public Sub Archivo_BytesGuardados_SeLeenConLaLecturaDelPrograma()
         Dim Ruta = Path.Combine(Path.GetTempPath(), "frm_" & Guid.NewGuid().ToString("N") & ".bin")
         Try
-            Assert.False(DFH.ApplyOptionValues(0, Ruta, New Byte() {0, 1, 254, 255}, Nothing).ErrorFcn)
+            Assert.False(DFH.WriteFileContent(0, Ruta, New Byte() {0, 1, 254, 255}, Nothing).ErrorFcn)
             Dim Leidos() As Byte = Nothing
             Assert.False(DFH.ReadFileBytes(0, Ruta, Leidos).ErrorFcn)
             Assert.Equal(New Byte() {0, 1, 254, 255}, Leidos)
@@ -116,7 +116,7 @@ Public Class FormsTests
         Dim Carpeta = Path.Combine(Path.GetTempPath(), "frm_" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
         Dim Ruta As String = "", Nombre As String = "", Mensaje As String = ""
         Try
-            Assert.True(DFH.SaveReportWithRetry(0, 1, 0, Mensaje, Carpeta, "Rep", ".", "txt", "0000", Ruta, Nombre))
+            Assert.True(DFH.GetFreeNumberedFile(0, 1, 0, Mensaje, Carpeta, "Rep", ".", "txt", "0000", Ruta, Nombre))
             Assert.EndsWith("Rep0001.txt", Ruta)
             Assert.False(Directory.Exists(Ruta))
             File.WriteAllText(Ruta, "informe")

@@ -135,7 +135,7 @@ Partial Public Class Frm_Codifica
         End If
 
         ' importe la informacion
-        If Not Document.Io.DocumentFileHelper.SaveReportWithRetry(AppContext.AppConfig.ModeHolder.Idioma, 0, 0, NomArchiv, AppContext.AppConfig.PathSettings.ArchivoSalva, AppContext.AppConfig.ValidarSalva, AppContext.AppConfig.SaltarLineas, Carpeta, StringResources.StringLookup.GetString(41654), Contenido, NomSalva, Nothing, Nothing, Nothing) Then
+        If Not Document.Io.DocumentFileHelper.GetFreeNumberedFile(AppContext.AppConfig.ModeHolder.Idioma, 0, 0, NomArchiv, AppContext.AppConfig.PathSettings.ArchivoSalva, AppContext.AppConfig.ValidarSalva, AppContext.AppConfig.SaltarLineas, Carpeta, StringResources.StringLookup.GetString(41654), Contenido, NomSalva, Nothing, Nothing, Nothing) Then
 
             ' restablecemos el cursor
             Me.Cursor = Cursors.Default
@@ -155,18 +155,18 @@ Partial Public Class Frm_Codifica
             If Not EsTexto Then
                 ' Reading from a file uses the origin bytes for tipo 1 and the destination for
                 ' tipo 2; in text mode the matching RichTextBox is read instead.
-                Opciones = Document.Io.DocumentFileHelper.ApplyOptionValues(AppContext.AppConfig.ModeHolder.Idioma, Contenido, _encoder2.OrigenBytes, Nothing)
+                Opciones = Document.Io.DocumentFileHelper.WriteFileContent(AppContext.AppConfig.ModeHolder.Idioma, Contenido, _encoder2.OrigenBytes, Nothing)
             Else
-                Opciones = Document.Io.DocumentFileHelper.LoadRichTextDocument(AppContext.AppConfig.ModeHolder.Idioma, CType(ControlHost.Invoke(GetOrigenRichTextBox(Me), Nothing), RichTextBox), Contenido)
+                Opciones = Document.Io.DocumentFileHelper.SaveRichTextDocument(AppContext.AppConfig.ModeHolder.Idioma, CType(ControlHost.Invoke(GetOrigenRichTextBox(Me), Nothing), RichTextBox), Contenido)
             End If
         End If
 
         ' destino
         If tipo = 2 Then
             If Not EsTexto Then
-                Opciones = Document.Io.DocumentFileHelper.ApplyOptionValues(AppContext.AppConfig.ModeHolder.Idioma, Contenido, Nothing, _encoder2.Destino)
+                Opciones = Document.Io.DocumentFileHelper.WriteFileContent(AppContext.AppConfig.ModeHolder.Idioma, Contenido, Nothing, _encoder2.Destino)
             Else
-                Opciones = Document.Io.DocumentFileHelper.LoadRichTextDocument(AppContext.AppConfig.ModeHolder.Idioma, CType(ControlHost.Invoke(GetDestinoRichTextBox(Me), Nothing), RichTextBox), Contenido)
+                Opciones = Document.Io.DocumentFileHelper.SaveRichTextDocument(AppContext.AppConfig.ModeHolder.Idioma, CType(ControlHost.Invoke(GetDestinoRichTextBox(Me), Nothing), RichTextBox), Contenido)
             End If
         End If
 

@@ -111,7 +111,7 @@ Partial Public Class Frm_Codifica
     ' Carpeta de los archivos del programa (opciones, licencia), creada si falta
     Private Sub CreateProgramFolder()
         Dim Mensaje As String = ""
-        Document.Io.DocumentFileHelper.TryWriteFile(AppContext.AppConfig.ModeHolder.Idioma, 1, 0, Mensaje, AppContext.AppConfig.PathSettings.RutaBase, Nothing, Nothing, _encoder2.ErrorMensajesObj)
+        Document.Io.DocumentFileHelper.EnsureFolder(AppContext.AppConfig.ModeHolder.Idioma, 1, 0, Mensaje, AppContext.AppConfig.PathSettings.RutaBase, Nothing, Nothing, _encoder2.ErrorMensajesObj)
     End Sub
 
     ' Sin trabajo en curso al empezar: la animación parada y su imagen oculta

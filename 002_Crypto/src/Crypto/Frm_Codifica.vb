@@ -30,8 +30,8 @@ Partial Public Class Frm_Codifica
             AppConfig.ModeHolder.IdiomaIndice = AppConfig.IdiomaIndiceDefault
             InvokeHiddenInitializer()
 
-            AppConfig.PathSettings.Ruta1 = DocumentFileHelper.FetchPageText(AppConfig.ModeHolder.Idioma, 1, Nothing, Nothing, Nothing)
-            AppConfig.PathSettings.RutaBase = DocumentFileHelper.FetchPageText(AppConfig.ModeHolder.Idioma, 2, Nothing, Nothing, Nothing)
+            AppConfig.PathSettings.Ruta1 = DocumentFileHelper.GetProgramPath(AppConfig.ModeHolder.Idioma, 1, Nothing, Nothing, Nothing)
+            AppConfig.PathSettings.RutaBase = DocumentFileHelper.GetProgramPath(AppConfig.ModeHolder.Idioma, 2, Nothing, Nothing, Nothing)
             ' All four file paths hang off RutaBase, so they must follow its assignment.
             AppConfig.PathSettings.RutaArchivo1 = AppConfig.PathSettings.RutaBase & StringLookup.GetString(38654)
             AppConfig.PathSettings.RutaArchivo2 = AppConfig.PathSettings.RutaBase & StringLookup.GetString(38668)

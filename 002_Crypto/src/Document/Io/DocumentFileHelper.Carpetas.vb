@@ -7,346 +7,346 @@ Partial Module DocumentFileHelper
 
     '================================================================================================
     'CARPETAS DE DIRECTORIO
-    Public Function ComposeFilePath(e As Object, o As Object, Optional aj As String = "", Optional ak As String = "", Optional al As String = "") As String
-        Dim am As String
+    Public Function ComposeFilePath(sourcePath As Object, targetPath As Object, Optional oldText As String = "", Optional newText As String = "", Optional suffix As String = "") As String
+        Dim fileName As String
         'obtiene path
-        am = GetPathSegment(e, 2, 0)
+        fileName = GetPathSegment(sourcePath, 2, 0)
 
         'prepara la ruta
-        If o.Substring(o.Length - 1, 1) = "\" Then
+        If targetPath.Substring(targetPath.Length - 1, 1) = "\" Then
         Else
             ' Adds a separator only when one is missing, so the segment is never glued to the last
-            ' folder name.
-            o = o & "\"
+            ' targetPath name.
+            targetPath = targetPath & "\"
         End If
-        o = o & am
+        targetPath = targetPath & fileName
 
-        If Len(aj) > 0 Then
-            If ak Is Nothing Then
-                ' A Nothing replacement drops every occurrence of aj instead of substituting it.
-                o = o.Replace(aj, "")
+        If Len(oldText) > 0 Then
+            If newText Is Nothing Then
+                ' A Nothing replacement drops every occurrence of oldText instead of substituting it.
+                targetPath = targetPath.Replace(oldText, "")
             Else
                 'si es nombre simplifica el nombre
-                o = o.Replace(aj, ak)
+                targetPath = targetPath.Replace(oldText, newText)
             End If
         End If
 
-        If al IsNot Nothing Then
-            o = o & al
+        If suffix IsNot Nothing Then
+            targetPath = targetPath & suffix
         End If
 
         ' Runs after every append, so the suffix and replacement text are normalised too.
-        o = o.Replace(StringLookup.GetString(15616), "\")
-        Return o
+        targetPath = targetPath.Replace(StringLookup.GetString(15616), "\")
+        Return targetPath
     End Function
 
 
     '================================================================================================
     'ARCHIVOS
-    Public Function DeleteMatchingFiles(e As Object, o As Integer, Optional aj As String = "") As Boolean
-        Dim ak As Boolean
-        Dim al As Integer
-        Dim an As String
+    Public Function DeleteMatchingFiles(folder As Object, mode As Integer, Optional pattern As String = "") As Boolean
+        Dim result As Boolean
+        Dim attempt As Integer
+        Dim filePath As String
 
-        If Directory.Exists(e) Then
+        If Directory.Exists(folder) Then
         Else
-            ak = False
+            result = False
             GoTo salir
         End If
 
         ' 1 empties the folder by deleting and recreating it, 2 deletes it entirely, 3 deletes
         ' matching files in all subfolders but keeps the folder tree. Other values change nothing
         ' and still return True.
-        If o = 1 Or o = 2 Then
+        If mode = 1 Or mode = 2 Then
             'borra arhivos
-            My.Computer.FileSystem.DeleteDirectory(e, FileIO.DeleteDirectoryOption.DeleteAllContents)
+            My.Computer.FileSystem.DeleteDirectory(folder, FileIO.DeleteDirectoryOption.DeleteAllContents)
 
-            If o = 1 Then
+            If mode = 1 Then
                 'prepara para limpiar 
-                al = 0
+                attempt = 0
                 ' Up to 10 attempts. If the folder still does not exist, returns False with its
                 ' contents already gone.
                 Do
-                    al = al + 1
-                    If al > 10 Then
-                        ak = False
+                    attempt = attempt + 1
+                    If attempt > 10 Then
+                        result = False
                         GoTo salir
                     End If
-                    Directory.CreateDirectory(e)
-                Loop While Not Directory.Exists(e)
+                    Directory.CreateDirectory(folder)
+                Loop While Not Directory.Exists(folder)
             End If
         End If
 
-        If o = 3 Then
+        If mode = 3 Then
             'borrar hasta el ultimo archivo en contenido de los subdirectorios
-            If aj = "" Then
-                aj = "*.*"
+            If pattern = "" Then
+                pattern = "*.*"
             End If
-            For Each an In My.Computer.FileSystem.GetFiles(e, FileIO.SearchOption.SearchAllSubDirectories, aj)
+            For Each filePath In My.Computer.FileSystem.GetFiles(folder, FileIO.SearchOption.SearchAllSubDirectories, pattern)
                 ' Files skip the Recycle Bin, and only error dialogs are shown.
-                My.Computer.FileSystem.DeleteFile(an, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                My.Computer.FileSystem.DeleteFile(filePath, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
             Next
         End If
-        ak = True
+        result = True
 
 salir:
-        Return ak
+        Return result
     End Function
 
-    Public Function GetFileInfoOrReport(e As Integer, o As Object) As FileInfo
-        Dim aj As FileInfo
-        Dim ak As FileInfo
+    Public Function GetFileInfoOrReport(messageMode As Integer, filePath As Object) As FileInfo
+        Dim result As FileInfo
+        Dim info As FileInfo
 
-        If My.Computer.FileSystem.FileExists(o) Then
+        If My.Computer.FileSystem.FileExists(filePath) Then
             HasError = False
 
             'optiene informacion del archivo
             Try
 
-                ak = My.Computer.FileSystem.GetFileInfo(o)
+                info = My.Computer.FileSystem.GetFileInfo(filePath)
             Catch ex As Exception
-                Dim al As String
-                al = "No tiene permiso para consultar el archivo:  " & o
+                Dim message As String
+                message = "No tiene permiso para consultar el archivo:  " & filePath
                 'mensaje de atencion
-                If e = 1 Then
-                    al = "ERROR al consultar el archivo: " & vbCrLf & vbCrLf & o
+                If messageMode = 1 Then
+                    message = "ERROR al consultar el archivo: " & vbCrLf & vbCrLf & filePath
                 End If
 
-                ' The wording depends on e. ak stays Nothing, so Nothing is returned with HasError
-                ' True.
-                Crypto.Mdl_General.Fcn_Mensajes(al, al & vbNewLine & vbNewLine & "ERR" & CStr(ex.HResult) & ": " & ex.Message, 6, Nothing, Nothing, Nothing)
+                ' The wording depends on messageMode. info stays Nothing, so Nothing is returned with
+                ' HasError True.
+                Crypto.Mdl_General.Fcn_Mensajes(message, message & vbNewLine & vbNewLine & "ERR" & CStr(ex.HResult) & ": " & ex.Message, 6, Nothing, Nothing, Nothing)
                 HasError = True
 
             End Try
 
-            aj = ak
+            result = info
         Else
             ' A missing file is reported but is not an error, so HasError stays False.
-            If e = 0 Then
-                Crypto.Mdl_General.Fcn_Mensajes(StringLookup.GetString(16794) & o, "", 0, Nothing, Nothing, Nothing)
+            If messageMode = 0 Then
+                Crypto.Mdl_General.Fcn_Mensajes(StringLookup.GetString(16794) & filePath, "", 0, Nothing, Nothing, Nothing)
             End If
-            If e = 1 Then
-                Crypto.Mdl_General.Fcn_Mensajes(StringLookup.GetString(16842) & o, "", 0, Nothing, Nothing, Nothing)
+            If messageMode = 1 Then
+                Crypto.Mdl_General.Fcn_Mensajes(StringLookup.GetString(16842) & filePath, "", 0, Nothing, Nothing, Nothing)
             End If
             HasError = False
-            aj = Nothing
+            result = Nothing
 
         End If
 
-        Return aj
+        Return result
     End Function
 
-    Public Function GetDirectoryFiles(e As Integer, o As Object, aj As Object) As FileInfo()
-        Dim ak As FileInfo()
-        Dim al As DirectoryInfo
+    Public Function GetDirectoryFiles(messageMode As Integer, folderPath As Object, pattern As Object) As FileInfo()
+        Dim files As FileInfo()
+        Dim folder As DirectoryInfo
 
         ' Built outside the Try, so an invalid path throws to the caller.
-        al = New DirectoryInfo(o)
+        folder = New DirectoryInfo(folderPath)
         'obtiene archivos del directoirio
-        ak = Nothing
+        files = Nothing
         HasError = False
 
         Try
             'verifica si el contenido si o no (switch)
-            If aj.Length > 0 Then
+            If pattern.Length > 0 Then
                 'obtiene lista de archives posterior al indicador
-                ak = al.GetFiles(aj)
+                files = folder.GetFiles(pattern)
             Else
 
-                ak = al.GetFiles
+                files = folder.GetFiles
             End If
 
         Catch ex As Exception
-            Dim am As String
-            am = "Error al consultar los archivos del directorio: " & vbCrLf & vbCrLf & o
+            Dim message As String
+            message = "Error al consultar los archivos del directorio: " & vbCrLf & vbCrLf & folderPath
 
-            If e = 1 Then
-                am = "ERROR al consultar las carpetas del directorio: " & vbCrLf & vbCrLf & o
+            If messageMode = 1 Then
+                message = "ERROR al consultar las carpetas del directorio: " & vbCrLf & vbCrLf & folderPath
             End If
 
             ' Only the Spanish text of the invalid path message is silenced. HasError is still
             ' set.
             If InStr(UCase(ex.Message), UCase("El nombre de archivo, el nombre del directorio o la sintaxis de la etiqueta del volumen son incorrectos"), CompareMethod.Binary) < 1 Then
-                Crypto.Mdl_General.Fcn_Mensajes(am, am & vbNewLine & vbNewLine & "ERR" & CStr(ex.HResult) & ": " & ex.Message, 6, Nothing, Nothing, Nothing)
+                Crypto.Mdl_General.Fcn_Mensajes(message, message & vbNewLine & vbNewLine & "ERR" & CStr(ex.HResult) & ": " & ex.Message, 6, Nothing, Nothing, Nothing)
             End If
 
             HasError = True
         End Try
 
-        Return ak
+        Return files
     End Function
-    Public Function ExtractValue(e As Object) As String
-        Dim o As String
-        Dim aj As Integer
-        Dim ak As Integer
+    Public Function ExtractValue(value As Object) As String
+        Dim result As String
+        Dim position As Integer
+        Dim otherPosition As Integer
 
         Try
             'verifica si tiene la letra inicial de carpeta
-            If InStr(e, "C:\") Then
+            If InStr(value, "C:\") Then
 
                 'remueve la letra de directorio
-                e = e.Replace("C:\", "")
+                value = value.Replace("C:\", "")
             End If
 
-            If e.Contains(StringLookup.GetString(3628)) Then
-                aj = e.IndexOf(StringLookup.GetString(3628))
-                ak = e.IndexOf(StringLookup.GetString(0))
-                If aj > ak Then
+            If value.Contains(StringLookup.GetString(3628)) Then
+                position = value.IndexOf(StringLookup.GetString(3628))
+                otherPosition = value.IndexOf(StringLookup.GetString(0))
+                If position > otherPosition Then
                     ' Also drops the character before the marker, e.g. "AB-X" with the marker at
                     ' index 3 keeps "AB". A marker at index 0 throws and the result is "".
-                    e = e.Substring(0, aj - 1)
+                    value = value.Substring(0, position - 1)
                 End If
             End If
 
-            If e.Contains(StringLookup.GetString(1954)) Then
-                aj = e.IndexOf(StringLookup.GetString(1954))
-                e = e.Substring(0, aj - 1)
+            If value.Contains(StringLookup.GetString(1954)) Then
+                position = value.IndexOf(StringLookup.GetString(1954))
+                value = value.Substring(0, position - 1)
             End If
 
             'recorta la cadena a partir del primer cero
-            If e.Contains("0") Then
-                aj = e.IndexOf("0")
-                e = e.Substring(0, aj)
+            If value.Contains("0") Then
+                position = value.IndexOf("0")
+                value = value.Substring(0, position)
             End If
 
             'obtener el area
-            If e = "" Then
-                o = ""
+            If value = "" Then
+                result = ""
             Else
                 ' obtener codigo asignado para el directorio
-                o = Codificacion.Cls_Codificacion.Fcn_Decodifica(e)
+                result = Codificacion.Cls_Codificacion.Fcn_Decodifica(value)
             End If
 
         Catch ex As Exception
-            o = ""
+            result = ""
         End Try
 
-        Return o
+        Return result
     End Function
-    Public Function TryWriteFile(e As Integer, o As Integer, aj As Integer, ByRef ak As String, al As Object, Optional am As Label = Nothing, Optional an As RichTextBox = Nothing, Optional ao As RichTextBox = Nothing) As Boolean
-        Dim ap As Boolean
-        Dim aq As Boolean
-        Dim ar As String
-        aq = False
+    Public Function EnsureFolder(messageMode As Integer, createMode As Integer, showMessages As Integer, ByRef errorMessage As String, folder As Object, Optional statusLabel As Label = Nothing, Optional firstBox As RichTextBox = Nothing, Optional secondBox As RichTextBox = Nothing) As Boolean
+        Dim result As Boolean
+        Dim exists As Boolean
+        Dim folderPath As String
+        exists = False
         ' Cleared first, so the caller sees "" unless folder creation failed.
-        ak = ""
+        errorMessage = ""
 
-        al = Trim(al)
-        If al Is Nothing Then
-            ap = True
+        folder = Trim(folder)
+        If folder Is Nothing Then
+            result = True
             GoTo salir
         End If
 
         ' An empty path counts as success without touching the disk.
-        If al = "" Then
-            ap = True
+        If folder = "" Then
+            result = True
             GoTo salir
         Else
-            ar = CStr(al)
+            folderPath = CStr(folder)
         End If
 
         'revisa si existe
-        If Directory.Exists(ar) Then
-            aq = True
-        ElseIf o = 1 Then
+        If Directory.Exists(folderPath) Then
+            exists = True
+        ElseIf createMode = 1 Then
             'comprueba permisos
             Try
-                Directory.CreateDirectory(ar)
-                aq = True
+                Directory.CreateDirectory(folderPath)
+                exists = True
             Catch ex As Exception
-                ak = ""
-                ak = "No tiene permiso para borrar el archivo: " & ar
-                If e = 1 Then
-                    ak = "ERROR al borrar el archivo: " & vbCrLf & vbCrLf & ar
+                errorMessage = ""
+                errorMessage = "No tiene permiso para borrar el archivo: " & folderPath
+                If messageMode = 1 Then
+                    errorMessage = "ERROR al borrar el archivo: " & vbCrLf & vbCrLf & folderPath
                 End If
                 'mensaje de error
-                If aj = 1 Then
-                    Crypto.Mdl_General.Fcn_Mensajes(ak, ak & vbNewLine & vbNewLine & "ERR" & CStr(ex.HResult) & ": " & ex.Message, 6, am, an, ao)
+                If showMessages = 1 Then
+                    Crypto.Mdl_General.Fcn_Mensajes(errorMessage, errorMessage & vbNewLine & vbNewLine & "ERR" & CStr(ex.HResult) & ": " & ex.Message, 6, statusLabel, firstBox, secondBox)
                 End If
 
             End Try
         End If
 
-        ap = aq
+        result = exists
 salir:
-        Return ap
+        Return result
     End Function
 
     '================================================================================================
-    Public Function DeleteListedFiles(e As Object) As Boolean
-        Dim o As Boolean
-        Dim aj As String()
-        Dim ak As String
-        Dim al As Integer
-        Dim am As Integer
+    Public Function CreatePathFolders(filePath As Object) As Boolean
+        Dim result As Boolean
+        Dim parts As String()
+        Dim folderPath As String
+        Dim index As Integer
+        Dim lastIndex As Integer
         'recupera la ruta
-        ak = ""
-        o = True
+        folderPath = ""
+        result = True
 
         ' The last segment is taken as a file name and not created. "C:\A\B\f.txt" creates C:\A
         ' and C:\A\B. A trailing backslash makes B the last folder created.
-        aj = Split(e, "\")
-        ak = aj(0)
-        am = aj.Length - 2
+        parts = Split(filePath, "\")
+        folderPath = parts(0)
+        lastIndex = parts.Length - 2
 
         'agrega las carpetas
-        al = 1
+        index = 1
 
-        While (al <= am)
-            ak = ak & "\" & aj(al)
+        While (index <= lastIndex)
+            folderPath = folderPath & "\" & parts(index)
             Try
-                If Not Directory.Exists(ak) Then
-                    Directory.CreateDirectory(ak)
+                If Not Directory.Exists(folderPath) Then
+                    Directory.CreateDirectory(folderPath)
                 End If
             Catch ex As Exception
-                o = False
+                result = False
                 ' Stops at the first failure. Folders created before it remain.
                 GoTo salir
             End Try
-            al = al + 1
+            index = index + 1
         End While
 
 salir:
-        Return o
+        Return result
     End Function
     '================================================================================================
-    Public Function FetchPageText(e As Integer, o As Integer, Optional aj As Label = Nothing, Optional ak As RichTextBox = Nothing, Optional al As RichTextBox = Nothing) As String
-        Dim am As String
-        am = ""
+    Public Function GetProgramPath(messageMode As Integer, pathKind As Integer, Optional statusLabel As Label = Nothing, Optional firstBox As RichTextBox = Nothing, Optional secondBox As RichTextBox = Nothing) As String
+        Dim programPath As String
+        programPath = ""
         Try
 
-            ' Any other o returns "".
-            If o = 1 Then
-                am = Application.StartupPath
+            ' Any other pathKind returns "".
+            If pathKind = 1 Then
+                programPath = Application.StartupPath
             End If
 
-            If o = 2 Then
-                'obtiene el path 
-                am = CStr(Reflection.Assembly.GetExecutingAssembly().CodeBase)
-                ' LocalPath turns the file URI into a plain path.
-                am = New Uri(am).LocalPath & "\"
+            If pathKind = 2 Then
+                'obtiene el programPath 
+                programPath = CStr(Reflection.Assembly.GetExecutingAssembly().CodeBase)
+                ' LocalPath turns the file URI into a plain programPath.
+                programPath = New Uri(programPath).LocalPath & "\"
 
                 ' A marker at index 0 is ignored.
-                If am.IndexOf(StringLookup.GetString(17462)) > 0 Then
-                    am = am.Substring(0, am.IndexOf(StringLookup.GetString(17462))) & "\"
+                If programPath.IndexOf(StringLookup.GetString(17462)) > 0 Then
+                    programPath = programPath.Substring(0, programPath.IndexOf(StringLookup.GetString(17462))) & "\"
                 End If
             End If
 
         Catch ex As Exception
-            Dim ao As String
-            ao = ""
-            ao = "Error al obtener los archivos externos: " & vbCrLf & vbCrLf
-            If e = 1 Then
-                ao = StringLookup.GetString(17566)
+            Dim message As String
+            message = ""
+            message = "Error al obtener los archivos externos: " & vbCrLf & vbCrLf
+            If messageMode = 1 Then
+                message = StringLookup.GetString(17566)
             End If
-            Crypto.Mdl_General.Fcn_Mensajes(ao, ao & vbNewLine & vbNewLine & "ERR" & CStr(ex.HResult) & ": " & ex.Message, 6, aj, ak, al)
+            Crypto.Mdl_General.Fcn_Mensajes(message, message & vbNewLine & vbNewLine & "ERR" & CStr(ex.HResult) & ": " & ex.Message, 6, statusLabel, firstBox, secondBox)
         End Try
 
-        ' Runs even after an error, on whatever am holds.
-        am = am.Replace(StringLookup.GetString(15616), "\")
-        am = Trim(am)
+        ' Runs even after an error, on whatever programPath holds.
+        programPath = programPath.Replace(StringLookup.GetString(15616), "\")
+        programPath = Trim(programPath)
 
-        Return am
+        Return programPath
     End Function
 
 

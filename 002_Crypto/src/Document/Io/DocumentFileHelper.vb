@@ -136,7 +136,7 @@ Namespace Document.Io
 
         End Function
 
-        Public Function ApplyOptionValues(ByVal messageMode As Integer, ByVal target As Object, ByVal data As Object, ByVal text As Object) As Opc_Funciones
+        Public Function WriteFileContent(ByVal messageMode As Integer, ByVal target As Object, ByVal data As Object, ByVal text As Object) As Opc_Funciones
 
             Dim status As Opc_Funciones
 
@@ -234,7 +234,7 @@ Namespace Document.Io
 
         End Function
 
-        Public Function LoadRichTextDocument(ByVal messageMode As Integer, ByVal target As Object, ByVal filePath As Object) As Opc_Funciones
+        Public Function SaveRichTextDocument(ByVal messageMode As Integer, ByVal target As Object, ByVal filePath As Object) As Opc_Funciones
 
             Dim result As Opc_Funciones
 
@@ -332,7 +332,7 @@ Namespace Document.Io
 
         End Function
 
-        Public Function ValidateContent(ByVal messageMode As Integer, ByVal folderPath As Object, ByVal namePart As Object, ByVal prefix As Object, ByVal suffix As Object, ByVal callerMode As Integer, Optional ByVal statusLabel As Label = Nothing, Optional ByVal firstBox As RichTextBox = Nothing, Optional ByVal secondBox As RichTextBox = Nothing) As Boolean
+        Public Function MatchingFileExists(ByVal messageMode As Integer, ByVal folderPath As Object, ByVal namePart As Object, ByVal prefix As Object, ByVal suffix As Object, ByVal callerMode As Integer, Optional ByVal statusLabel As Label = Nothing, Optional ByVal firstBox As RichTextBox = Nothing, Optional ByVal secondBox As RichTextBox = Nothing) As Boolean
 
             Dim pattern As String
 
@@ -346,7 +346,7 @@ Namespace Document.Io
 
         End Function
 
-        Public Function SaveReportWithRetry(ByVal messageMode As Integer, ByVal createFile As Integer, ByVal showMessages As Integer, ByRef errorMessage As String, ByVal folder As Object, ByVal baseName As Object, ByVal extensionPrefix As Object, ByVal extension As Object, ByVal numberFormat As Object, ByRef filePath As String, ByRef fileName As String, Optional ByVal statusLabel As Label = Nothing, Optional ByVal firstBox As RichTextBox = Nothing, Optional ByVal secondBox As RichTextBox = Nothing) As Boolean
+        Public Function GetFreeNumberedFile(ByVal messageMode As Integer, ByVal createFile As Integer, ByVal showMessages As Integer, ByRef errorMessage As String, ByVal folder As Object, ByVal baseName As Object, ByVal extensionPrefix As Object, ByVal extension As Object, ByVal numberFormat As Object, ByRef filePath As String, ByRef fileName As String, Optional ByVal statusLabel As Label = Nothing, Optional ByVal firstBox As RichTextBox = Nothing, Optional ByVal secondBox As RichTextBox = Nothing) As Boolean
 
             Dim fileNumber As Integer
 
@@ -374,7 +374,7 @@ Namespace Document.Io
 
             ' The result is not checked, so the number search runs even if this call set
             ' errorMessage.
-            TryWriteFile(messageMode, 1, showMessages, errorMessage, folderPath, statusLabel, firstBox, secondBox)
+            EnsureFolder(messageMode, 1, showMessages, errorMessage, folderPath, statusLabel, firstBox, secondBox)
 
             'Se trata de obtener un número libre
 
@@ -392,9 +392,9 @@ Namespace Document.Io
                 ' joined directly.
                 filePath = folderPath & fileName
 
-                ' The first number for which ValidateContent finds no match in the folder is kept.
+                ' The first number for which MatchingFileExists finds no match in the folder is kept.
                 ' messageMode is passed on as its callerMode.
-                If Not ValidateContent(0, folderPath, namePart, "", StringLookup.A4K10ZfUtj(16688), messageMode) Then Exit Do
+                If Not MatchingFileExists(0, folderPath, namePart, "", StringLookup.A4K10ZfUtj(16688), messageMode) Then Exit Do
 
                 fileNumber += 1
 
@@ -413,7 +413,7 @@ Namespace Document.Io
             Loop
 
             ' As above, errorMessage may be set here while the method still returns True.
-            TryWriteFile(messageMode, 1, showMessages, errorMessage, folderPath, statusLabel, firstBox, secondBox)
+            EnsureFolder(messageMode, 1, showMessages, errorMessage, folderPath, statusLabel, firstBox, secondBox)
 
             If createFile = 1 Then
 
