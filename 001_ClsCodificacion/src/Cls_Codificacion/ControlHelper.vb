@@ -12,10 +12,6 @@ Public Module ControlHelper
         End If
         Return Control
     End Function
-
-    Public Function FIsControlInvk(ByVal Control As Control, ByVal Valor As Object) As Control
-        Return Fcn_ObtenerControl(Control, Valor)
-    End Function
 End Module
 
 Public Module StatusReporter

@@ -143,7 +143,7 @@ Module UiHelpers
         Mdl_General.Fcn_OpcFcnInit(pOpc_Funciones)
         Try
             If FrtxtRText IsNot Nothing Then
-                FrtxtRText = ControlHelper.FIsControlInvk(FrtxtRText, Nothing)
+                FrtxtRText = ControlHelper.Fcn_ObtenerControl(FrtxtRText, Nothing)
                 If faddTime Then FrtxtRText.Text += (dTime.ToString("dd/MM/yyyy HH:mm:ss") + vbCrLf)
                 If xTRText IsNot Nothing Then
                     If AddtoRtf Then

@@ -39,7 +39,7 @@ Partial Public Class Frm_Codifica
 
         ' escribimos el archivo
         If Not uRcHfV6cwUspnZ1iYO.Mdl_ArchivoSeguridad.SerializeRecord(Archivo, 31, 1) Then Exit Sub
-        If Not uRcHfV6cwUspnZ1iYO.Mdl_ArchivoSeguridad.SerializeLicense(Archivo, Datos) Then Exit Sub
+        If Not uRcHfV6cwUspnZ1iYO.Mdl_ArchivoSeguridad.SerializeSettings(Archivo, Datos) Then Exit Sub
 
         ' cerramos el archivo
         Try

@@ -216,7 +216,7 @@ Partial Public Class Frm_Codifica
             Return
         End If
 
-        datosConfig = uRcHfV6cwUspnZ1iYO.Mdl_ArchivoSeguridad.DeserializeLicense(fsConfig)
+        datosConfig = uRcHfV6cwUspnZ1iYO.Mdl_ArchivoSeguridad.DeserializeSettings(fsConfig)
         If Document.Io.DocumentFileHelper.HasError Then
             fsConfig.Close()
             Return

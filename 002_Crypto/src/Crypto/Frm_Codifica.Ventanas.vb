@@ -7,7 +7,6 @@ Imports Microsoft.Win32
 Imports System.Windows
 Imports System.Management
 
-Imports Helper
 Imports System.Runtime.CompilerServices
 
 Namespace Crypto

@@ -103,7 +103,7 @@ Partial Public Class Frm_Codifica
 
             AppConfig.PathSettings.InfoOrigen = _encoder2.InfoOrigen
 
-            GetArchivoTextBox(Me).ReadOnly = CBool(IIf(True, True, False))
+            GetArchivoTextBox(Me).ReadOnly = True
 
             ' Each lookup by name returns the enum value the encoder stores. The combo index is
             ' derived from it further down.

@@ -6,14 +6,14 @@ Public Class Frm_Mens
     '// generada.
     '//////////////////////////////////////////////////////////////////
 
-    Private Sub cerrar_click(e As Object, o As EventArgs) Handles Frm_MensajesCerrarButton.Click
+    Private Sub cerrar_click(sender As Object, e As EventArgs) Handles Frm_MensajesCerrarButton.Click
 
         ' Hiding keeps the same instance and its details text for the next Show.
         Me.Hide()
 
     End Sub
 
-    Private Sub limpiar_click(e As Object, o As EventArgs) Handles Frm_MensajesLimpiarButton.Click
+    Private Sub limpiar_click(sender As Object, e As EventArgs) Handles Frm_MensajesLimpiarButton.Click
 
         Me.Opc_DetExRichTextBox.Text = ""
 
@@ -23,12 +23,12 @@ Public Class Frm_Mens
     ''' The user's close request is cancelled, so the instance is not disposed by closing and can
     ''' be shown again. Closing for application exit or shutdown goes ahead.
     ''' </summary>
-    Private Sub Frm_Detallesexcepción_FormClosing(e As Object, o As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Frm_Detallesexcepción_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
         '''''' Cancelamos el cierre del formulario, esto para reutilizar el mismo objeto y no
         '''''' dar tanto trabajo al recolector de basura
 
-        If o.CloseReason = CloseReason.UserClosing Then o.Cancel = True
+        If e.CloseReason = CloseReason.UserClosing Then e.Cancel = True
 
     End Sub
 

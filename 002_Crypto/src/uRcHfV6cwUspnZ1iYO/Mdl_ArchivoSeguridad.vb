@@ -15,30 +15,24 @@ Friend Module Mdl_ArchivoSeguridad
 
     End Structure
 
-    Public Function DeserializeRecord(ByVal e As Object) As StoredRecord
+    Public Function DeserializeRecord(ByVal stream As Object) As StoredRecord
 
         Dim record As StoredRecord
         Dim formatter As System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
 
-        Select Case True
-
-            Case True
-
-                formatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-
-        End Select
+        formatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
 
         Document.Io.DocumentFileHelper.HasError = False
 
         Try
 
-            record = CType(formatter.Deserialize(CType(e, IO.Stream)), StoredRecord)
+            record = CType(formatter.Deserialize(CType(stream, IO.Stream)), StoredRecord)
 
         Catch ex As Exception
 
             Document.Io.DocumentFileHelper.HasError = True
 
-            CType(e, IO.Stream).Close()
+            CType(stream, IO.Stream).Close()
 
         End Try
 
@@ -46,22 +40,22 @@ Friend Module Mdl_ArchivoSeguridad
 
     End Function
 
-    Public Function SerializeRecord(ByVal e As Object, ByVal o As Integer, ByVal aj As Integer) As Boolean
+    Public Function SerializeRecord(ByVal stream As Object, ByVal firstIndex As Integer, ByVal secondIndex As Integer) As Boolean
 
         Dim formatter As System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
         Dim record As StoredRecord
 
         Document.Io.DocumentFileHelper.HasError = False
 
-        record.FirstIndex = o
+        record.FirstIndex = firstIndex
 
-        record.SecondIndex = aj
+        record.SecondIndex = secondIndex
 
         formatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
 
         Try
 
-            formatter.Serialize(CType(e, IO.Stream), record)
+            formatter.Serialize(CType(stream, IO.Stream), record)
 
         Catch ex As Exception
 
@@ -77,7 +71,7 @@ Friend Module Mdl_ArchivoSeguridad
 
             Fcn_Mensajes(message, message & vbCrLf & vbCrLf & ex.HResult & " : " & ex.ToString, 6, Nothing, Nothing, Frm_Mens.Opc_DetExRichTextBox)
 
-            CType(e, IO.Stream).Close()
+            CType(stream, IO.Stream).Close()
 
             Return False
 
@@ -87,24 +81,18 @@ Friend Module Mdl_ArchivoSeguridad
 
     End Function
 
-    Public Function DeserializeLicense(ByVal e As Object) As AppContext.AppConfig.SavedSettings
+    Public Function DeserializeSettings(ByVal stream As Object) As AppContext.AppConfig.SavedSettings
 
         Dim settings As AppContext.AppConfig.SavedSettings
         Dim formatter As System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
 
-        Select Case True
-
-            Case True
-
-                formatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-
-        End Select
+        formatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
 
         Document.Io.DocumentFileHelper.HasError = False
 
         Try
 
-            settings = CType(formatter.Deserialize(CType(e, IO.Stream)), AppContext.AppConfig.SavedSettings)
+            settings = CType(formatter.Deserialize(CType(stream, IO.Stream)), AppContext.AppConfig.SavedSettings)
 
         Catch ex As Exception
 
@@ -120,7 +108,7 @@ Friend Module Mdl_ArchivoSeguridad
 
             Fcn_Mensajes(message, message & vbCrLf & vbCrLf & ex.HResult & " : " & ex.ToString, 6, Nothing, Nothing, Nothing)
 
-            CType(e, IO.Stream).Close()
+            CType(stream, IO.Stream).Close()
 
         End Try
 
@@ -128,7 +116,7 @@ Friend Module Mdl_ArchivoSeguridad
 
     End Function
 
-    Public Function SerializeLicense(ByVal e As Object, ByVal o As AppContext.AppConfig.SavedSettings) As Boolean
+    Public Function SerializeSettings(ByVal stream As Object, ByVal settings As AppContext.AppConfig.SavedSettings) As Boolean
 
         Dim formatter As System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
 
@@ -138,7 +126,7 @@ Friend Module Mdl_ArchivoSeguridad
 
         Try
 
-            formatter.Serialize(CType(e, IO.Stream), o)
+            formatter.Serialize(CType(stream, IO.Stream), settings)
 
         Catch ex As Exception
 
@@ -154,7 +142,7 @@ Friend Module Mdl_ArchivoSeguridad
 
             Fcn_Mensajes(message, message & vbCrLf & vbCrLf & ex.HResult & " : " & ex.ToString, 6, Nothing, Nothing, Nothing)
 
-            CType(e, IO.Stream).Close()
+            CType(stream, IO.Stream).Close()
 
             Return False
 
