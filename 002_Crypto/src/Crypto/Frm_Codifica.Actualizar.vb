@@ -9,7 +9,7 @@ Partial Public Class Frm_Codifica
         Try
             Process.Start(AppContext.AppConfig.Opc_Programa_WebDir)
         Catch ex As Exception
-            Mdl_General.Fcn_Mensajes(AppContext.AppConfig.Opc_Programa_WebDir & ": " & ex.Message, "", 4, Nothing, _encoder2.ErrorMensajesObj, Nothing)
+            Mdl_General.Fcn_Mensajes(AppContext.AppConfig.Opc_Programa_WebDir & ": " & ex.Message, "", 4, Nothing, _encode.ErrorMensajesObj, Nothing)
         End Try
     End Sub
 

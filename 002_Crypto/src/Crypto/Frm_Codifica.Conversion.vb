@@ -10,7 +10,7 @@ Partial Public Class Frm_Codifica
             ' This runs before the encoder reads CurrentLanguage, so the encoder gets the language
             ' as it stands after initialization.
             InvokeHiddenInitializer()
-            _encoder2.Idioma = AppContext.AppConfig.ModeHolder.CurrentLanguage
+            _encode.Idioma = AppContext.AppConfig.ModeHolder.CurrentLanguage
             ApplyModeLayout()
             Fcn_Estado()
         End If
@@ -19,8 +19,8 @@ Partial Public Class Frm_Codifica
     Private Sub OnSourceSelected(sender As Object, e As EventArgs)
         ' Every new source selection starts again from origin type 0, written to both the encoder
         ' and its combo box.
-        _encoder2.InfoOrigen = 0
-        NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoOrigen}, Nothing, Nothing, False, True)
+        _encode.InfoOrigen = 0
+        NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encode.InfoOrigen}, Nothing, Nothing, False, True)
         NewLateBinding.LateCall(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
     End Sub
 
@@ -34,21 +34,21 @@ Partial Public Class Frm_Codifica
         ' For action 0, an origin of type 1 forces origin 0 and destination 1, so the encoder and
         ' both combo boxes agree.
         If Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectEqual(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(0, Cls_Codificacion.Cls_Codificar_General.InfoAcc), False), Operators.CompareObjectEqual(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(1, Cls_Codificacion.Cls_Codificar_General.InfoOri), False))) Then
-            _encoder2.InfoOrigen = 0
-            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoOrigen}, Nothing, Nothing, False, True)
+            _encode.InfoOrigen = 0
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encode.InfoOrigen}, Nothing, Nothing, False, True)
             NewLateBinding.LateCall(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
-            _encoder2.InfoDestino = 1
-            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoDestino}, Nothing, Nothing, False, True)
+            _encode.InfoDestino = 1
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encode.InfoDestino}, Nothing, Nothing, False, True)
             NewLateBinding.LateCall(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
         End If
         ' For action 1, a destination of type 1 forces origin 1 and destination 0. The two blocks
         ' test different action values, so at most one of them runs.
         If Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectEqual(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(1, Cls_Codificacion.Cls_Codificar_General.InfoAcc), False), Operators.CompareObjectEqual(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), CType(1, Cls_Codificacion.Cls_Codificar_General.InfoDes), False))) Then
-            _encoder2.InfoOrigen = 1
-            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoOrigen}, Nothing, Nothing, False, True)
+            _encode.InfoOrigen = 1
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encode.InfoOrigen}, Nothing, Nothing, False, True)
             NewLateBinding.LateCall(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
-            _encoder2.InfoDestino = 0
-            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoDestino}, Nothing, Nothing, False, True)
+            _encode.InfoDestino = 0
+            NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encode.InfoDestino}, Nothing, Nothing, False, True)
             NewLateBinding.LateCall(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
         End If
         ' The destination editor is prepared whether or not either rule above applied.
@@ -69,8 +69,8 @@ Partial Public Class Frm_Codifica
         NewLateBinding.LateCall(ControlHost.Invoke(GetOrigenRichTextBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
         ' Flips the action: 0 becomes 1, while 1 or any other value becomes 0. The result is
         ' written to the encoder and then to the combo box.
-        _encoder2.InfoAccion = Conversions.ToInteger(IIf(Operators.ConditionalCompareObjectEqual(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), 0, False), 1, 0))
-        NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encoder2.InfoAccion}, Nothing, Nothing, False, True)
+        _encode.InfoAccion = Conversions.ToInteger(IIf(Operators.ConditionalCompareObjectEqual(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing), 0, False), 1, 0))
+        NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {_encode.InfoAccion}, Nothing, Nothing, False, True)
         NewLateBinding.LateCall(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)
         NewLateBinding.LateSetComplex(ControlHost.Invoke(GetDestinoRichTextBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39180), New Object() {""}, Nothing, Nothing, False, True)
         NewLateBinding.LateCall(ControlHost.Invoke(GetDestinoRichTextBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(29798), New Object() {}, Nothing, Nothing, Nothing, True)

@@ -117,7 +117,7 @@ Partial Class Frm_Codifica
 
     Public Frm_AcercaDe As Frm_AcercaDe
     Private _encoder As Cls_Codificacion.Cls_Codificar
-    Private _encoder2 As Cls_Codificacion.Cls_Codificar_General.Encode
+    Private _encode As Cls_Codificacion.Cls_Codificar_General.Encode
     Private _formOptions As Mdl_General.Opc_Funciones
     Private ControlHost As ControlFinder = New ControlFinder(AddressOf Fcn_ThRControl)
 

@@ -39,7 +39,7 @@ Partial Public Class Frm_Codifica
                 End If
 
                 FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, _
-                              _encoder2.MensajesObj, _
+                              _encode.MensajesObj, _
                               _ini_det_msg, _
                               Nothing, _
                               True, True, False, False, _
@@ -92,7 +92,7 @@ Partial Public Class Frm_Codifica
             End If
 
             FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, _
-                             _encoder2.MensajesObj, _
+                             _encode.MensajesObj, _
                              _ini_det_msg, _
                              Nothing, _
                              True, True, False, False, _
@@ -183,7 +183,7 @@ Partial Public Class Frm_Codifica
             End If
 
             FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, _
-                             _encoder2.MensajesObj, _
+                             _encode.MensajesObj, _
                              _det_aux_msg, _
                              Nothing, _
                              True, True, False, False, _
@@ -205,14 +205,14 @@ Partial Public Class Frm_Codifica
                 ' The two checks are independent; if neither matches, OrigenBytes keeps its
                 ' previous value. Both use the default encoding but read different properties of
                 ' the rich text box.
-                _encoder2.OrigenBytes = CType(CallByName(System.Text.Encoding.Default, _
+                _encode.OrigenBytes = CType(CallByName(System.Text.Encoding.Default, _
                                                          StringResources.StringLookup.GetString(40660), _
                                                          CallType.Method, _
                                                          CallByName(ControlHost.Invoke(GetOrigenRichTextBox(Me), Nothing), StringResources.StringLookup.GetString(30062), CallType.Get)), Byte())
             End If
 
             If CallByName(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = InfoOri.Formato Then
-                _encoder2.OrigenBytes = CType(CallByName(System.Text.Encoding.Default, _
+                _encode.OrigenBytes = CType(CallByName(System.Text.Encoding.Default, _
                                                          StringResources.StringLookup.GetString(40660), _
                                                          CallType.Method, _
                                                          CallByName(ControlHost.Invoke(GetOrigenRichTextBox(Me), Nothing), StringResources.StringLookup.GetString(39180), CallType.Get)), Byte())
@@ -222,20 +222,20 @@ Partial Public Class Frm_Codifica
 
         Catch ex As Exception
 
-            ' On failure the error is recorded on _encoder2 and _formOptions, and the same options
+            ' On failure the error is recorded on _encode and _formOptions, and the same options
             ' object is still returned.
-            _encoder2.ErrorFcn = True ' La función presentó un error!
-            _encoder2.ErrorExcp = ex ' Guarda el error...
-            _encoder2.ErrorCod = 1 ' Detectando el error...
-            _encoder2.ErrorMensaje = StringResources.StringLookup.GetString(40680)
+            _encode.ErrorFcn = True ' La función presentó un error!
+            _encode.ErrorExcp = ex ' Guarda el error...
+            _encode.ErrorCod = 1 ' Detectando el error...
+            _encode.ErrorMensaje = StringResources.StringLookup.GetString(40680)
 
             If AppContext.AppConfig.ModeHolder.Idioma = 1 Then
-                _encoder2.ErrorMensaje = StringResources.StringLookup.GetString(40784)
+                _encode.ErrorMensaje = StringResources.StringLookup.GetString(40784)
             End If
 
             Mdl_General.Fcn_OpcFcnError(AppContext.AppConfig.ModeHolder.Idioma, _
                                         _formOptions, _
-                                        _encoder2.ErrorMensaje, _
+                                        _encode.ErrorMensaje, _
                                         ex, _
                                         False, _
                                         True)
@@ -274,7 +274,7 @@ Partial Public Class Frm_Codifica
             End If
 
             FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, _
-                             CType(IIf(_opc.ErrorFcn, _encoder2.ErrorMensajesObj, _encoder2.MensajesObj), RichTextBox), _
+                             CType(IIf(_opc.ErrorFcn, _encode.ErrorMensajesObj, _encode.MensajesObj), RichTextBox), _
                              _msg, _
                              Nothing, _
                              True, True, False, False, _
@@ -303,10 +303,10 @@ Partial Public Class Frm_Codifica
             ' Names are derived from the first selected file only.
             _archivo = GetFileSelector(Me).FileNames(0)
 
-            _encoder2.Archivos_Origen = GetFileSelector(Me).FileNames
+            _encode.Archivos_Origen = GetFileSelector(Me).FileNames
 
             ' UBound is the last index, so three files give 2 + 1 = 3.
-            _n_archivos = UBound(_encoder2.Archivos_Origen) + 1
+            _n_archivos = UBound(_encode.Archivos_Origen) + 1
 
             If CallByName(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Get) = InfoAcc.Codificar Then
                 ' Replace removes every occurrence of the suffix, not just a trailing one.
@@ -318,7 +318,7 @@ Partial Public Class Frm_Codifica
                 _archivo = _archivo & StringResources.StringLookup.GetString(39168)
             End If
 
-            _encoder2.Archivo_Origen = _archivo
+            _encode.Archivo_Origen = _archivo
 
             ' With suffix S: encoding "a.txt" keeps source "a.txt" and gives destination "a.txtS";
             ' decoding "a.txt" gives source "a.txtS" and destination "a.txt".

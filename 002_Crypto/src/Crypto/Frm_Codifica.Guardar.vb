@@ -53,7 +53,7 @@ Partial Public Class Frm_Codifica
             End If
             ' A close failure is reported here but not rethrown, so the saved message below is
             ' still shown.
-            Mdl_General.Fcn_Mensajes(MsjError, MsjError & StringResources.StringLookup.GetString(2614) & CStr(ex.HResult) & StringResources.StringLookup.GetString(308) & ex.ToString(), 0, Nothing, _encoder2.ErrorMensajesObj, Nothing)
+            Mdl_General.Fcn_Mensajes(MsjError, MsjError & StringResources.StringLookup.GetString(2614) & CStr(ex.HResult) & StringResources.StringLookup.GetString(308) & ex.ToString(), 0, Nothing, _encode.ErrorMensajesObj, Nothing)
         End Try
 
         ' mostramos el mensaje de salvado
@@ -155,7 +155,7 @@ Partial Public Class Frm_Codifica
             If Not EsTexto Then
                 ' Reading from a file uses the origin bytes for tipo 1 and the destination for
                 ' tipo 2; in text mode the matching RichTextBox is read instead.
-                Opciones = Document.Io.DocumentFileHelper.WriteFileContent(AppContext.AppConfig.ModeHolder.Idioma, Contenido, _encoder2.OrigenBytes, Nothing)
+                Opciones = Document.Io.DocumentFileHelper.WriteFileContent(AppContext.AppConfig.ModeHolder.Idioma, Contenido, _encode.OrigenBytes, Nothing)
             Else
                 Opciones = Document.Io.DocumentFileHelper.SaveRichTextDocument(AppContext.AppConfig.ModeHolder.Idioma, CType(ControlHost.Invoke(GetOrigenRichTextBox(Me), Nothing), RichTextBox), Contenido)
             End If
@@ -164,7 +164,7 @@ Partial Public Class Frm_Codifica
         ' destino
         If tipo = 2 Then
             If Not EsTexto Then
-                Opciones = Document.Io.DocumentFileHelper.WriteFileContent(AppContext.AppConfig.ModeHolder.Idioma, Contenido, Nothing, _encoder2.Destino)
+                Opciones = Document.Io.DocumentFileHelper.WriteFileContent(AppContext.AppConfig.ModeHolder.Idioma, Contenido, Nothing, _encode.Destino)
             Else
                 Opciones = Document.Io.DocumentFileHelper.SaveRichTextDocument(AppContext.AppConfig.ModeHolder.Idioma, CType(ControlHost.Invoke(GetDestinoRichTextBox(Me), Nothing), RichTextBox), Contenido)
             End If
@@ -184,7 +184,7 @@ Partial Public Class Frm_Codifica
         End If
 
         ' mostramos los mensajes
-        FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, CType(IIf(Opciones.ErrorFcn, _encoder2.ErrorMensajesObj, _encoder2.MensajesObj), RichTextBox), Mensaje, Nothing, True, True, False, False, Opciones)
+        FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, CType(IIf(Opciones.ErrorFcn, _encode.ErrorMensajesObj, _encode.MensajesObj), RichTextBox), Mensaje, Nothing, True, True, False, False, Opciones)
 
         ' restablecemos el cursor
         ResetSession()
@@ -226,16 +226,16 @@ Partial Public Class Frm_Codifica
         End If
 
         ' actualizamos la informacion
-        _encoder2.InfoAccion = 0
+        _encode.InfoAccion = 0
         ' These values are the same for either tipo; only the check above depends on it.
-        _encoder2.InfoOrigen = 1
-        _encoder2.InfoDestino = 0
+        _encode.InfoOrigen = 1
+        _encode.InfoDestino = 0
 
         ' The encoder fields are set first and then copied into the combos, so both hold the same
         ' values.
-        CallByName(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Let, _encoder2.InfoAccion)
-        CallByName(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Let, _encoder2.InfoOrigen)
-        CallByName(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Let, _encoder2.InfoDestino)
+        CallByName(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Let, _encode.InfoAccion)
+        CallByName(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Let, _encode.InfoOrigen)
+        CallByName(ControlHost.Invoke(GetInfoDesComboBox(Me), Nothing), StringResources.StringLookup.GetString(39022), CallType.Let, _encode.InfoDestino)
         ' Called on the origin combo only after all three values are set.
         CallByName(ControlHost.Invoke(GetInfoOriComboBox(Me), Nothing), StringResources.StringLookup.GetString(29798), CallType.Method)
 

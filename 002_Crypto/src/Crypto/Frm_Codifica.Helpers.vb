@@ -93,7 +93,7 @@ Partial Public Class Frm_Codifica
     Private Sub Fcn_PasosProgreso(Pasos As Integer)
         Dim Mensaje As String = "Pasos del proceso: " & Pasos
         If AppContext.AppConfig.ModeHolder.Idioma = 1 Then Mensaje = "Process steps: " & Pasos
-        Mdl_General.Fcn_Mensajes(Mensaje, "", 4, Nothing, _encoder2.MensajesObj, Nothing)
+        Mdl_General.Fcn_Mensajes(Mensaje, "", 4, Nothing, _encode.MensajesObj, Nothing)
     End Sub
 #End Region
 
@@ -111,7 +111,7 @@ Partial Public Class Frm_Codifica
     ' Carpeta de los archivos del programa (opciones, licencia), creada si falta
     Private Sub CreateProgramFolder()
         Dim Mensaje As String = ""
-        Document.Io.DocumentFileHelper.EnsureFolder(AppContext.AppConfig.ModeHolder.Idioma, 1, 0, Mensaje, AppContext.AppConfig.PathSettings.RutaBase, Nothing, Nothing, _encoder2.ErrorMensajesObj)
+        Document.Io.DocumentFileHelper.EnsureFolder(AppContext.AppConfig.ModeHolder.Idioma, 1, 0, Mensaje, AppContext.AppConfig.PathSettings.RutaBase, Nothing, Nothing, _encode.ErrorMensajesObj)
     End Sub
 
     ' Sin trabajo en curso al empezar: la animación parada y su imagen oculta

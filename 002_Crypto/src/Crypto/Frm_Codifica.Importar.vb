@@ -72,7 +72,7 @@ Partial Public Class Frm_Codifica
         ' This failure path reports, resets the session and restores the cursor. Combo boxes
         ' already set above are not reverted.
         If (OpcFcn.ErrorFcn = True) Then
-            FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, Me._encoder2.ErrorMensajesObj, OpcFcn.ErrorMensaje, Nothing, True, True, False, False, OpcFcn)
+            FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, Me._encode.ErrorMensajesObj, OpcFcn.ErrorMensaje, Nothing, True, True, False, False, OpcFcn)
             ResetSession()
             Me.Cursor = Cursors.Default
             Application.DoEvents()
@@ -103,7 +103,7 @@ Partial Public Class Frm_Codifica
             txtEncodeObj.CabeceraPosterior = Cls_Codificacion.Cls_Codificar_General.PRG_COD_CABECERAPOSTERIOR
             Cls_Codificacion.Cls_Codificar_General.Fcn_CodificaCabLee(AppContext.AppConfig.ModeHolder.Idioma, EncodeStringByteObj, EncodeStringByteObj.Bytes, txtEncodeObj)
             If (EncodeStringByteObj.ErrorFcn = True) Then
-                FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(Me._encoder2.Idioma, Me._encoder2.ErrorMensajesObj, EncodeStringByteObj.ErrorMensaje, Nothing, True, True, False, False, OpcFcn)
+                FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(Me._encode.Idioma, Me._encode.ErrorMensajesObj, EncodeStringByteObj.ErrorMensaje, Nothing, True, True, False, False, OpcFcn)
                 ResetSession()
                 Me.Cursor = Cursors.Default
                 Application.DoEvents()
@@ -153,7 +153,7 @@ Partial Public Class Frm_Codifica
 
         ' The message list is chosen by the same flag as DiagError, so the text and its list stay
         ' paired.
-        FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, IIf(OpcFcn.ErrorFcn, Me._encoder2.ErrorMensajesObj, Me._encoder2.MensajesObj), DiagError, Nothing, True, True, False, False, OpcFcn)
+        FormHelpers.WinFormsHelpers.WriteReportToRichTextBox(AppContext.AppConfig.ModeHolder.Idioma, IIf(OpcFcn.ErrorFcn, Me._encode.ErrorMensajesObj, Me._encode.MensajesObj), DiagError, Nothing, True, True, False, False, OpcFcn)
         ' This is the same cleanup as the early exits: session reset, then cursor restored and
         ' pumped.
         ResetSession()
@@ -176,14 +176,14 @@ Partial Public Class Frm_Codifica
     Private Sub InfoAccion_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
         ' Action 0 sets the flag on the four option combos to True, and action 1 sets it to False.
         ' Any other value leaves them unchanged.
-        Me._encoder2.InfoAccion = CInt(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing))
-        If Me._encoder2.InfoAccion = 0 Then
+        Me._encode.InfoAccion = CInt(NewLateBinding.LateGet(ControlHost.Invoke(GetInfoAccionComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing))
+        If Me._encode.InfoAccion = 0 Then
             NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoCodComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
             NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoEncComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
             NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoComComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
             NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoOfuComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {True}, Nothing, Nothing, False, True)
         End If
-        If Me._encoder2.InfoAccion = 1 Then
+        If Me._encode.InfoAccion = 1 Then
             NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoCodComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {False}, Nothing, Nothing, False, True)
             NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoEncComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {False}, Nothing, Nothing, False, True)
             NewLateBinding.LateSetComplex(ControlHost.Invoke(GetInfoComComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(40068), New Object() {False}, Nothing, Nothing, False, True)

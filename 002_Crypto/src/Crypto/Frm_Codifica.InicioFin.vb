@@ -225,7 +225,7 @@ Partial Public Class Frm_Codifica
         AppContext.AppConfig.ModeHolder.Opcion1 = datosConfig.Opcion1
         InvokeHiddenInitializer()
         ' Idioma is copied only after InvokeHiddenInitializer has run.
-        _encoder2.Idioma = AppContext.AppConfig.ModeHolder.Idioma
+        _encode.Idioma = AppContext.AppConfig.ModeHolder.Idioma
         AppContext.AppConfig.ModeHolder.Prioridad = datosConfig.Prioridad
         ' The priority is kept twice, as the current value and as the saved one.
         AppContext.AppConfig.PathSettings.SavedPriority = datosConfig.Prioridad
@@ -246,7 +246,7 @@ Partial Public Class Frm_Codifica
             If AppContext.AppConfig.ModeHolder.Idioma = 1 Then
                 strTitulo = "Error al leer el archivo de configuración: " & AppContext.AppConfig.PathSettings.ConfigFile
             End If
-            Mdl_General.Fcn_Mensajes(strTitulo, strTitulo & vbCrLf & "Error " & CStr(ex.HResult) & " - " & ex.Message, 0, Nothing, _encoder2.ErrorMensajesObj, Nothing)
+            Mdl_General.Fcn_Mensajes(strTitulo, strTitulo & vbCrLf & "Error " & CStr(ex.HResult) & " - " & ex.Message, 0, Nothing, _encode.ErrorMensajesObj, Nothing)
         End Try
 
         AppContext.AppConfig.PathSettings.LoadingFlag = 1

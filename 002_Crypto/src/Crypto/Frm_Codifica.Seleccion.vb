@@ -97,7 +97,7 @@ Partial Public Class Frm_Codifica
         UpdateCharacterCount(Me.OrigenBytesVLabel, Me.OrigenRichTextBox, CInt(CallByName(InfoOriComboBox, StringLookup.A4K10ZfUtj(39022), CallType.Get)))
 
         ' For any other InfoOrigen value, both buttons keep whatever state they had before.
-        If _encoder2.InfoOrigen = 0 Or _encoder2.InfoOrigen = 1 Then
+        If _encode.InfoOrigen = 0 Or _encode.InfoOrigen = 1 Then
 
             If CallByName(InfoOriComboBox, StringLookup.A4K10ZfUtj(39022), CallType.Get) = InfoDes.Binario Then
                 ' Enabled only when the read length is greater than 0, so an empty box disables

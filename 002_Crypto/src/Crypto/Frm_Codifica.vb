@@ -95,58 +95,58 @@ Partial Public Class Frm_Codifica
             GetGenToolTip(Me).IsBalloon = True
 
             '=== Inicializar Variables =========================================================
-            _encoder2 = New Encode
-            _encoder2.Idioma = AppConfig.ModeHolder.Idioma
-            _encoder2.InfoAccion = 0
-            _encoder2.InfoOrigen = 0
-            _encoder2.InfoDestino = 0
+            _encode = New Encode
+            _encode.Idioma = AppConfig.ModeHolder.Idioma
+            _encode.InfoAccion = 0
+            _encode.InfoOrigen = 0
+            _encode.InfoDestino = 0
 
-            AppConfig.PathSettings.InfoOrigen = _encoder2.InfoOrigen
+            AppConfig.PathSettings.InfoOrigen = _encode.InfoOrigen
 
             GetArchivoTextBox(Me).ReadOnly = True
 
             ' Each lookup by name returns the enum value the encoder stores. The combo index is
             ' derived from it further down.
             _Enum = Mdl_Cadenas.Fcn_EnumArray(AppConfig.ModeHolder.Idioma, InfoCod_Array, StringLookup.GetString(31590), 0)
-            _encoder2.InfoCodificacion = _Enum.ValorEnum
+            _encode.InfoCodificacion = _Enum.ValorEnum
 
             _Enum = Mdl_Cadenas.Fcn_EnumArray(AppConfig.ModeHolder.Idioma, InfoEnc_Array, StringLookup.GetString(31448), 0)
-            _encoder2.InfoEncriptado = _Enum.ValorEnum
+            _encode.InfoEncriptado = _Enum.ValorEnum
 
             _Enum = Mdl_Cadenas.Fcn_EnumArray(AppConfig.ModeHolder.Idioma, InfoCom_Array, StringLookup.GetString(31320), 0)
-            _encoder2.InfoCompresion = _Enum.ValorEnum
+            _encode.InfoCompresion = _Enum.ValorEnum
 
             _Enum = Mdl_Cadenas.Fcn_EnumArray(AppConfig.ModeHolder.Idioma, InfoOfu_Array, StringLookup.GetString(31186), 0)
-            _encoder2.InfoOfuscacion = _Enum.ValorEnum
+            _encode.InfoOfuscacion = _Enum.ValorEnum
 
-            _encoder2.Obj_Clean = False
+            _encode.Obj_Clean = False
 
-            _encoder2.Texto_DestinoObj = CType(ControlHost.Invoke(GetDestinoRichTextBox(Me), Nothing), RichTextBox)
-            _encoder2.MensajesObj = CType(ControlHost.Invoke(GetDestinoProcesoRichTextBox(Me), Nothing), RichTextBox)
-            _encoder2.ErrorMensajesObj = CType(ControlHost.Invoke(GetDestinoErrorMsgRichTextBox(Me), Nothing), RichTextBox)
+            _encode.Texto_DestinoObj = CType(ControlHost.Invoke(GetDestinoRichTextBox(Me), Nothing), RichTextBox)
+            _encode.MensajesObj = CType(ControlHost.Invoke(GetDestinoProcesoRichTextBox(Me), Nothing), RichTextBox)
+            _encode.ErrorMensajesObj = CType(ControlHost.Invoke(GetDestinoErrorMsgRichTextBox(Me), Nothing), RichTextBox)
             ' The options share the encoder's error box, so both write errors to the same control.
-            _formOptions.ErrorMensajesObj = _encoder2.ErrorMensajesObj
+            _formOptions.ErrorMensajesObj = _encode.ErrorMensajesObj
 
             '== Informacion de Opciones ====================================================================
             GetOpcCodConfIdiomaComboBox(Me).SelectedIndex = AppConfig.ModeHolder.IdiomaIndice
-            GetInfoAccionComboBox(Me).SelectedIndex = _encoder2.InfoAccion
-            GetInfoOriComboBox(Me).SelectedIndex = _encoder2.InfoOrigen
-            GetInfoDesComboBox(Me).SelectedIndex = _encoder2.InfoDestino
+            GetInfoAccionComboBox(Me).SelectedIndex = _encode.InfoAccion
+            GetInfoOriComboBox(Me).SelectedIndex = _encode.InfoOrigen
+            GetInfoDesComboBox(Me).SelectedIndex = _encode.InfoDestino
 
             '== Informacion de Opciones ====================================================================
             Dim InfoCodificacion As Array = InfoCod_Array
             ' This reverse lookup maps the stored enum value back to its list position, so the
             ' combo shows the value picked above by name.
-            _Enum = Mdl_Cadenas.Fcn_EnumArray(AppConfig.ModeHolder.Idioma, InfoCodificacion, Nothing, _encoder2.InfoCodificacion)
+            _Enum = Mdl_Cadenas.Fcn_EnumArray(AppConfig.ModeHolder.Idioma, InfoCodificacion, Nothing, _encode.InfoCodificacion)
             GetInfoCodComboBox(Me).SelectedIndex = _Enum.Id
 
-            _Enum = Mdl_Cadenas.Fcn_EnumArray(AppConfig.ModeHolder.Idioma, InfoEnc_Array, Nothing, _encoder2.InfoEncriptado)
+            _Enum = Mdl_Cadenas.Fcn_EnumArray(AppConfig.ModeHolder.Idioma, InfoEnc_Array, Nothing, _encode.InfoEncriptado)
             GetInfoEncComboBox(Me).SelectedIndex = _Enum.Id
 
-            _Enum = Mdl_Cadenas.Fcn_EnumArray(AppConfig.ModeHolder.Idioma, InfoCom_Array, Nothing, _encoder2.InfoCompresion)
+            _Enum = Mdl_Cadenas.Fcn_EnumArray(AppConfig.ModeHolder.Idioma, InfoCom_Array, Nothing, _encode.InfoCompresion)
             GetInfoComComboBox(Me).SelectedIndex = _Enum.Id
 
-            _Enum = Mdl_Cadenas.Fcn_EnumArray(AppConfig.ModeHolder.Idioma, InfoOfu_Array, Nothing, _encoder2.InfoOfuscacion)
+            _Enum = Mdl_Cadenas.Fcn_EnumArray(AppConfig.ModeHolder.Idioma, InfoOfu_Array, Nothing, _encode.InfoOfuscacion)
             GetInfoOfuComboBox(Me).SelectedIndex = _Enum.Id
 
             ' The password box is disabled only while the first encryption entry is selected.
@@ -156,7 +156,7 @@ Partial Public Class Frm_Codifica
             CreateProgramFolder()
             RunPrimaryStartup()
 
-            LicenseRegistry.ReadLicenseFile(Nothing, _encoder2.MensajesObj, Nothing)
+            LicenseRegistry.ReadLicenseFile(Nothing, _encode.MensajesObj, Nothing)
             ShowLicenseState()
 
             ' Index 2 is the third origin entry. Only non-zero license types lose it, and RemoveAt
@@ -191,12 +191,12 @@ Partial Public Class Frm_Codifica
             ' Only exceptions other than the four caught above are recorded here, with error code
             ' 1. Those four are dropped without setting ErrorFcn, and in every failure case
             ' Cargado stays unset.
-            _encoder2.ErrorFcn = True
-            _encoder2.ErrorExcp = ex
-            _encoder2.ErrorCod = 1
-            _encoder2.ErrorMensaje = StringLookup.GetString(38864)
+            _encode.ErrorFcn = True
+            _encode.ErrorExcp = ex
+            _encode.ErrorCod = 1
+            _encode.ErrorMensaje = StringLookup.GetString(38864)
             If AppConfig.ModeHolder.Idioma = 1 Then
-                _encoder2.ErrorMensaje = StringLookup.GetString(38946)
+                _encode.ErrorMensaje = StringLookup.GetString(38946)
             End If
         End Try
     End Sub
@@ -268,7 +268,7 @@ Partial Public Class Frm_Codifica
     Private Sub EncodeFromFile()
         ' Archivo_Origen is refreshed only on the file path. Text origins leave any earlier value
         ' in place.
-        _encoder2.Archivo_Origen = CStr(CallByName(ControlHost.Invoke(GetArchivoTextBox(Me), Nothing), StringLookup.GetString(30062), CallType.Get))
+        _encode.Archivo_Origen = CStr(CallByName(ControlHost.Invoke(GetArchivoTextBox(Me), Nothing), StringLookup.GetString(30062), CallType.Get))
 
         '=== Iniciar el Motor ================================================================================
         Fcn_Codificar()
