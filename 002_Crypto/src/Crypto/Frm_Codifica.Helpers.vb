@@ -2,27 +2,9 @@ Namespace Crypto
 Partial Public Class Frm_Codifica
 
 #Region "Textos de la ventana y diálogos"
-    Private Sub SetFormText(Forma As Form, Texto As String)
-        Forma.Text = Texto
-    End Sub
-    Private Sub SetToolStripItemText(Item As ToolStripItem, Texto As String)
-        Item.Text = Texto
-    End Sub
-    Private Sub SetButtonText(Boton As Button, Texto As String)
-        Boton.Text = Texto
-    End Sub
-    Private Sub SetLabelText(Etiqueta As Label, Texto As String)
-        Etiqueta.Text = Texto
-    End Sub
-    Private Function GetComboBoxItems(Combo As ComboBox) As ComboBox.ObjectCollection
-        Return Combo.Items
-    End Function
     ' Cambia el texto de la entrada; la añade cuando el índice pasa del final
     Private Sub SetComboItem(Items As ComboBox.ObjectCollection, Indice As Integer, Texto As String)
         If Indice < Items.Count Then Items(Indice) = Texto Else Items.Add(Texto)
-    End Sub
-    Private Sub SetControlVisible(Control As Control, Visible As Boolean)
-        Control.Visible = Visible
     End Sub
     ' Sin pestañas: 1 trae al frente el panel de origen, 2 el de destino
     Private Sub SelectTab(Pestana As Integer)
