@@ -154,7 +154,7 @@ Partial Public Class Frm_Codifica
         End If
 
         Call StartProcessAnimation(AppContext.AppConfig.ModeHolder.Idioma, _
-                         1, _
+                         ThReadProcesosIndice.GifAnimado_Procesando, _
                          2, _
                          1, _
                          New ControlFinder(AddressOf Fcn_ThRControl), _
@@ -172,7 +172,7 @@ Partial Public Class Frm_Codifica
 
             ' A failure here is reported rather than rethrown, so Fcn_Detener_Ini still clears
             ' EnEjecucion afterwards.
-            Call StopProcessAnimation(1)
+            Call StopProcessAnimation(ThReadProcesosIndice.GifAnimado_Procesando)
 
         Catch ex As Exception
 

@@ -99,7 +99,7 @@ Namespace FormHelpers
                     NomModCar = "No se pudo generar el grupo, error en modificación Nro: " & NomMod
                 End If
                 '---
-                Call Fcn_Mensajes(NomModCar, NomModCar & "," & ErrHand & "." & ex.ToString, 6, Nothing, Nothing, Nothing)
+                Call Fcn_Mensajes(NomModCar, NomModCar & "," & ErrHand & "." & ex.ToString, TipoMsg.Err, Nothing, Nothing, Nothing)
                 Exit Function
                 '---
             End Try
@@ -157,7 +157,7 @@ Namespace FormHelpers
                     NomModCar = "No se pudo generar el item de cargue, error en modificación Nro: " & NomMod
                 End If
                 '---
-                Call Fcn_Mensajes(NomModCar, NomModCar & "," & ErrHand & "." & ex.ToString, 6, Nothing, Nothing, Nothing)
+                Call Fcn_Mensajes(NomModCar, NomModCar & "," & ErrHand & "." & ex.ToString, TipoMsg.Err, Nothing, Nothing, Nothing)
                 Exit Function
                 '---
             End Try
@@ -283,7 +283,7 @@ Namespace FormHelpers
             Dim Cad_Msg As String = Nothing
             '---
             If (Cad_Msg <> "") Then
-                Call Fcn_Mensajes(Cad_Msg, "", 6, Nothing, Nothing, Nothing)
+                Call Fcn_Mensajes(Cad_Msg, "", TipoMsg.Err, Nothing, Nothing, Nothing)
             End If
             '---
             Return True
@@ -323,7 +323,7 @@ Namespace FormHelpers
                     TxtMsg = "No se pudo recorrer en modificación: " & TvrCHldrm.Text
                 End If
                 '---
-                Call Fcn_Mensajes(TxtMsg, TxtMsg & "," & ErrHand & "." & ex.ToString(), 6, Nothing, Nothing, Nothing)
+                Call Fcn_Mensajes(TxtMsg, TxtMsg & "," & ErrHand & "." & ex.ToString(), TipoMsg.Err, Nothing, Nothing, Nothing)
                 '---
             End Try
             '---

@@ -69,7 +69,7 @@ Friend Module Mdl_ArchivoSeguridad
 
             End If
 
-            Fcn_Mensajes(message, message & vbCrLf & vbCrLf & ex.HResult & " : " & ex.ToString, 6, Nothing, Nothing, Frm_Mens.Opc_DetExRichTextBox)
+            Fcn_Mensajes(message, message & vbCrLf & vbCrLf & ex.HResult & " : " & ex.ToString, TipoMsg.Err, Nothing, Nothing, Frm_Mens.Opc_DetExRichTextBox)
 
             CType(stream, IO.Stream).Close()
 
@@ -106,7 +106,7 @@ Friend Module Mdl_ArchivoSeguridad
 
             End If
 
-            Fcn_Mensajes(message, message & vbCrLf & vbCrLf & ex.HResult & " : " & ex.ToString, 6, Nothing, Nothing, Nothing)
+            Fcn_Mensajes(message, message & vbCrLf & vbCrLf & ex.HResult & " : " & ex.ToString, TipoMsg.Err, Nothing, Nothing, Nothing)
 
             CType(stream, IO.Stream).Close()
 
@@ -140,7 +140,7 @@ Friend Module Mdl_ArchivoSeguridad
 
             End If
 
-            Fcn_Mensajes(message, message & vbCrLf & vbCrLf & ex.HResult & " : " & ex.ToString, 6, Nothing, Nothing, Nothing)
+            Fcn_Mensajes(message, message & vbCrLf & vbCrLf & ex.HResult & " : " & ex.ToString, TipoMsg.Err, Nothing, Nothing, Nothing)
 
             CType(stream, IO.Stream).Close()
 

@@ -114,7 +114,7 @@ salir:
 
                 ' The wording depends on messageMode. info stays Nothing, so Nothing is returned with
                 ' HasError True.
-                Crypto.Mdl_General.Fcn_Mensajes(message, message & vbNewLine & vbNewLine & "ERR" & CStr(ex.HResult) & ": " & ex.Message, 6, Nothing, Nothing, Nothing)
+                Crypto.Mdl_General.Fcn_Mensajes(message, message & vbNewLine & vbNewLine & "ERR" & CStr(ex.HResult) & ": " & ex.Message, Crypto.TipoMsg.Err, Nothing, Nothing, Nothing)
                 HasError = True
 
             End Try
@@ -167,7 +167,7 @@ salir:
             ' Only the Spanish text of the invalid path message is silenced. HasError is still
             ' set.
             If InStr(UCase(ex.Message), UCase("El nombre de archivo, el nombre del directorio o la sintaxis de la etiqueta del volumen son incorrectos"), CompareMethod.Binary) < 1 Then
-                Crypto.Mdl_General.Fcn_Mensajes(message, message & vbNewLine & vbNewLine & "ERR" & CStr(ex.HResult) & ": " & ex.Message, 6, Nothing, Nothing, Nothing)
+                Crypto.Mdl_General.Fcn_Mensajes(message, message & vbNewLine & vbNewLine & "ERR" & CStr(ex.HResult) & ": " & ex.Message, Crypto.TipoMsg.Err, Nothing, Nothing, Nothing)
             End If
 
             HasError = True
@@ -261,7 +261,7 @@ salir:
                 End If
                 'mensaje de error
                 If showMessages = 1 Then
-                    Crypto.Mdl_General.Fcn_Mensajes(errorMessage, errorMessage & vbNewLine & vbNewLine & "ERR" & CStr(ex.HResult) & ": " & ex.Message, 6, statusLabel, firstBox, secondBox)
+                    Crypto.Mdl_General.Fcn_Mensajes(errorMessage, errorMessage & vbNewLine & vbNewLine & "ERR" & CStr(ex.HResult) & ": " & ex.Message, Crypto.TipoMsg.Err, statusLabel, firstBox, secondBox)
                 End If
 
             End Try
@@ -339,7 +339,7 @@ salir:
             If messageMode = 1 Then
                 message = StringLookup.GetString(17566)
             End If
-            Crypto.Mdl_General.Fcn_Mensajes(message, message & vbNewLine & vbNewLine & "ERR" & CStr(ex.HResult) & ": " & ex.Message, 6, statusLabel, firstBox, secondBox)
+            Crypto.Mdl_General.Fcn_Mensajes(message, message & vbNewLine & vbNewLine & "ERR" & CStr(ex.HResult) & ": " & ex.Message, Crypto.TipoMsg.Err, statusLabel, firstBox, secondBox)
         End Try
 
         ' Runs even after an error, on whatever programPath holds.

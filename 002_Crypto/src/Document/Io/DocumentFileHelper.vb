@@ -443,7 +443,7 @@ Namespace Document.Io
 
                     If messageMode = 1 Then errorText = StringLookup.A4K10ZfUtj(16748) & filePath
 
-                    If showMessages = 1 Then Fcn_Mensajes(errorText, errorText & StringLookup.A4K10ZfUtj(2614) & ex.ToString() & StringLookup.A4K10ZfUtj(308) & ex.Message, 6, statusLabel, firstBox, secondBox)
+                    If showMessages = 1 Then Fcn_Mensajes(errorText, errorText & StringLookup.A4K10ZfUtj(2614) & ex.ToString() & StringLookup.A4K10ZfUtj(308) & ex.Message, Crypto.TipoMsg.Err, statusLabel, firstBox, secondBox)
 
                     filePath = ""
 
