@@ -5,21 +5,21 @@ Namespace Crypto
 Partial Public Class Frm_Codifica
 
     ''' <summary>
-    ''' o picks the box role, 1 for the source and 2 for the result. Any other value skips the
+    ''' mode picks the box role, 1 for the source and 2 for the result. Any other value skips the
     ''' reset, both combo checks and the button step; only the final pair of calls still runs.
     ''' </summary>
-    Private Sub ApplyEncoding(ByVal e As RichTextBox, ByVal o As Integer)
+    Private Sub ApplyEncoding(ByVal editor As RichTextBox, ByVal mode As Integer)
 
-        Dim box As Object = e
+        Dim box As Object = editor
 
-        If o = 1 Or o = 2 Then
+        If mode = 1 Or mode = 2 Then
             ' Set to 0 first because every later step in this method reads this member back as its
             ' first argument.
             CallByName(box, StringLookup.A4K10ZfUtj(40002), CallType.Let, 0)
         End If
 
         'Origen
-        If o = 1 Then
+        If mode = 1 Then
             ' Only InfoDes.Binario and InfoDes.Texto are handled. Any other selection leaves the
             ' box as it is until the shared step below.
             If CallByName(InfoOriComboBox, StringLookup.A4K10ZfUtj(39022), CallType.Get) = InfoDes.Binario Then
@@ -37,7 +37,7 @@ Partial Public Class Frm_Codifica
         End If
 
         'Destino
-        If o = 2 Then
+        If mode = 2 Then
             If CallByName(InfoDesComboBox, StringLookup.A4K10ZfUtj(39022), CallType.Get) = InfoDes.Binario Then
                 CallByName(box, StringLookup.A4K10ZfUtj(30062), CallType.Let,
                            CallByName(CallByName(box, StringLookup.A4K10ZfUtj(30062), CallType.Get), StringLookup.A4K10ZfUtj(41166), CallType.Method,
@@ -52,7 +52,7 @@ Partial Public Class Frm_Codifica
             End If
         End If
 
-        ' Runs for every o and every selection, so with Binario selected this rewrite happens
+        ' Runs for every mode and every selection, so with Binario selected this rewrite happens
         ' twice.
         CallByName(box, StringLookup.A4K10ZfUtj(30062), CallType.Let,
                    CallByName(CallByName(box, StringLookup.A4K10ZfUtj(30062), CallType.Get), StringLookup.A4K10ZfUtj(41166), CallType.Method,
@@ -61,10 +61,10 @@ Partial Public Class Frm_Codifica
         ' Called last, after all the property rewrites above.
         CallByName(box, StringLookup.A4K10ZfUtj(29798), CallType.Method)
 
-        If o = 1 Then
+        If mode = 1 Then
             CallByName(OrigenDeleteSelectedButton, StringLookup.A4K10ZfUtj(40068), CallType.Let, False)
         End If
-        If o = 2 Then
+        If mode = 2 Then
             CallByName(DestinoDeleteSelectedButton, StringLookup.A4K10ZfUtj(40068), CallType.Let, False)
         End If
 
