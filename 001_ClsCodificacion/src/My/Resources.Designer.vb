@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On
 
-Namespace Resources
+Namespace My.Resources
     
     '''<summary>
     '''  Clase de recurso fuertemente tipado, para buscar cadenas traducidas, etc.
@@ -10,7 +10,7 @@ Namespace Resources
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
      Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute(),  _
      Global.Microsoft.VisualBasic.HideModuleNameAttribute()>  _
-    Friend Module ResourceText
+    Friend Module Resources
         
         Private resourceMan As Global.System.Resources.ResourceManager
         
@@ -20,10 +20,10 @@ Namespace Resources
         '''  Devuelve la instancia de ResourceManager almacenada en caché utilizada por esta clase.
         '''</summary>
         <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Friend ReadOnly Property Manager() As Global.System.Resources.ResourceManager
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
                 If Object.ReferenceEquals(resourceMan, Nothing) Then
-                    resourceMan = New Global.System.Resources.ResourceManager("Cls_Codificacion.Resources", GetType(ResourceText).Assembly)
+                    resourceMan = New Global.System.Resources.ResourceManager("Cls_Codificacion.Resources", GetType(Resources).Assembly)
                 End If
                 Return resourceMan
             End Get
