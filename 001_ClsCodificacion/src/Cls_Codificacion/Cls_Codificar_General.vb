@@ -888,7 +888,7 @@ evitando problemas con la codificación de porcentaje y la decodificación desde
             Call Fcn_Mensajes("", "", 3, StatusLabel, RichTextBox, RichTextBoxEx)
         End If
 
-        Call StatusReporter.Fcn_DatFileIni(Idioma, 1, ModoVis, ErrorMens, destFile, StatusLabel, RichTextBox, RichTextBoxEx)
+        Call FileHelper.Fcn_DatFileIni(Idioma, 1, ModoVis, ErrorMens, destFile, StatusLabel, RichTextBox, RichTextBoxEx)
 
         Try
 
@@ -952,7 +952,7 @@ evitando problemas con la codificación de porcentaje y la decodificación desde
             My.Computer.FileSystem.DeleteFile(destFile)
         End If
 
-        Call StatusReporter.Fcn_DatFileIni(Idioma, 1, ModoVis, ErrorMens, destFile, StatusLabel, RichTextBox, RichTextBoxEx)
+        Call FileHelper.Fcn_DatFileIni(Idioma, 1, ModoVis, ErrorMens, destFile, StatusLabel, RichTextBox, RichTextBoxEx)
 
         Dim Valor As String
         Valor = "Decomporession ok: " & destFile
