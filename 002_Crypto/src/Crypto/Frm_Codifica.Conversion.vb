@@ -9,7 +9,7 @@ Partial Public Class Frm_Codifica
             AppContext.AppConfig.ModeHolder.SelectedLanguage = Conversions.ToInteger(NewLateBinding.LateGet(ControlHost.Invoke(GetOpcCodConfIdiomaComboBox(Me), Nothing), Nothing, StringResources.StringLookup.GetString(39022), New Object() {}, Nothing, Nothing, Nothing))
             ' This runs before the encoder reads CurrentLanguage, so the encoder gets the language
             ' as it stands after initialization.
-            InvokeHiddenInitializer()
+            InitializeLanguage()
             _encode.Idioma = AppContext.AppConfig.ModeHolder.CurrentLanguage
             ApplyModeLayout()
             Fcn_Estado()

@@ -82,7 +82,7 @@ Partial Public Class Frm_Codifica
 #Region "Arranque"
     ' El idioma es el índice del combo de idioma: ModeHolder lo guarda bajo todos sus nombres, no hay
     ' más estado que derivar
-    Private Sub InvokeHiddenInitializer()
+    Private Sub InitializeLanguage()
     End Sub
 
     ' Opciones guardadas

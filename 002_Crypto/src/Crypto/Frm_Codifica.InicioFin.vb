@@ -223,8 +223,8 @@ Partial Public Class Frm_Codifica
         End If
 
         AppContext.AppConfig.ModeHolder.Opcion1 = datosConfig.Opcion1
-        InvokeHiddenInitializer()
-        ' Idioma is copied only after InvokeHiddenInitializer has run.
+        InitializeLanguage()
+        ' Idioma is copied only after InitializeLanguage has run.
         _encode.Idioma = AppContext.AppConfig.ModeHolder.Idioma
         AppContext.AppConfig.ModeHolder.Prioridad = datosConfig.Prioridad
         ' The priority is kept twice, as the current value and as the saved one.

@@ -28,7 +28,7 @@ Partial Public Class Frm_Codifica
 
         Try
             AppConfig.ModeHolder.IdiomaIndice = AppConfig.IdiomaIndiceDefault
-            InvokeHiddenInitializer()
+            InitializeLanguage()
 
             AppConfig.PathSettings.Ruta1 = DocumentFileHelper.GetProgramPath(AppConfig.ModeHolder.Idioma, 1, Nothing, Nothing, Nothing)
             AppConfig.PathSettings.RutaBase = DocumentFileHelper.GetProgramPath(AppConfig.ModeHolder.Idioma, 2, Nothing, Nothing, Nothing)
