@@ -1,7 +1,7 @@
 Namespace Crypto
 Partial Public Class Frm_Codifica
 
-#Region "Textos de la ventana y diálogos"
+#Region "Combos y paneles"
     ' Cambia el texto de la entrada; la añade cuando el índice pasa del final
     Private Sub SetComboItem(Items As ComboBox.ObjectCollection, Indice As Integer, Texto As String)
         If Indice < Items.Count Then Items(Indice) = Texto Else Items.Add(Texto)
